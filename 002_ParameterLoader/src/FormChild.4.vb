@@ -34,7 +34,7 @@ Partial Public Class FormChild
             ' Columns come only from the Add calls below, so the fixed column indexes used later
             ' stay valid even if a data source is bound to the grid.
             .AutoGenerateColumns = False
-            .TopLeftHeaderCell.Value = PublicDefine.GeneralTbl.Item(1)
+            .TopLeftHeaderCell.Value = PublicDefine.GeneralTbl(1)
             .TopLeftHeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
             ' With DockStyle.Top only the height of 75 from Size is kept; the width follows
             ' Panel5.

@@ -93,7 +93,7 @@ Partial Public Class FormChild
                     If ComboElectrode.SelectedIndex = 0 Or ComboElectrode.SelectedIndex = 1 Then
                         flg = CheckLoHi(e.FormattedValue, 0, 14)
                     Else
-                        flg = CheckLoHi(e.FormattedValue, -1.5, 1.5)
+                        flg = CheckLoHi(e.FormattedValue, -1.5F, 1.5F)
                     End If
                 Case 2 '　平均化時間
                     If ComboElectrode.SelectedIndex = 0 Or ComboElectrode.SelectedIndex = 1 Then

@@ -275,7 +275,7 @@ Partial Public Class FormMain
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Function GetCsvParam(ByVal idx As Integer, ByVal typ As CSVPRM_TYPE, ByVal key1 As String, ByVal no1 As Integer, Optional ByVal key2 As String = "", Optional ByVal no2 As Integer = 0, Optional ByVal no3 As Integer = -1) As String
+    Private Function GetCsvParam(ByVal idx As Integer, ByVal typ As CSVPRM_TYPE, ByVal key1 As String, Optional ByVal no1 As Integer = 0, Optional ByVal key2 As String = "", Optional ByVal no2 As Integer = 0, Optional ByVal no3 As Integer = -1) As String
         Dim cmd As String
         Dim param As String = ""
         Dim cols() As String
@@ -320,7 +320,7 @@ Partial Public Class FormMain
     ''' <param name="no3"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Function GetCsvParamInt(ByVal idx As Integer, ByVal typ As Integer, ByVal key1 As String, ByVal no1 As Integer, Optional ByVal key2 As String = "", Optional ByVal no2 As Integer = 0, Optional ByVal no3 As Integer = -1) As Integer
+    Private Function GetCsvParamInt(ByVal idx As Integer, ByVal typ As Integer, ByVal key1 As String, Optional ByVal no1 As Integer = 0, Optional ByVal key2 As String = "", Optional ByVal no2 As Integer = 0, Optional ByVal no3 As Integer = -1) As Integer
 
         Dim ret As Integer
         Dim val As String

@@ -172,7 +172,7 @@ Partial Public Class FormMain
             'バージョンが異なっていればxmlファイルを削除
             If xmlDoc.SelectSingleNode("/data/fid").InnerText <> "1.41" Then
                 System.IO.File.Delete(FXML_SETING)
-                MsgBox(GetXmlMsg(language:=gCulture, fKind:="msg", mNo:=16), MsgBoxStyle.OkOnly)
+                MsgBox(GetXmlMsg(gCulture, "msg", 16), MsgBoxStyle.OkOnly)
                 Application.Restart()
                 ' Exit Sub keeps the rest of Load from running while the restart happens.
                 Exit Sub
@@ -180,7 +180,7 @@ Partial Public Class FormMain
 
         Catch ex As Exception
             System.IO.File.Delete(FXML_SETING)
-            MsgBox(GetXmlMsg(language:=gCulture, fKind:="msg", mNo:=16), MsgBoxStyle.OkOnly)
+            MsgBox(GetXmlMsg(gCulture, "msg", 16), MsgBoxStyle.OkOnly)
             Application.Restart()
             Exit Sub
         End Try
@@ -270,7 +270,7 @@ Partial Public Class FormMain
         Dim mMsg As String
 
         If gEditFlg = True Then
-            mMsg = GetXmlMsg(language:=gCulture, fKind:="msg", mNo:=4)
+            mMsg = GetXmlMsg(gCulture, "msg", 4)
 
             Dim btn As DialogResult = MsgBoxEx(Me, mMsg, MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "")
             ' Any answer other than OK, including closing the box, cancels the close.

@@ -40,6 +40,18 @@ Module PublicDefine
     ' MS有効（0:MS無）
     Public gMSflg As Integer
 
+    ' gMSflg の値（Modbus の機種）
+    Public Enum eMachineType As Integer
+        RAICHU = 0
+        ACROSS = 1
+        MASTER = 2
+    End Enum
+
+    ' 論理式の演算子コード（STR_OPE2 の順、1 から）
+    Public Enum OPE As Integer
+        Sprt = 9
+    End Enum
+
     ''' <summary>
     ''' Callers test these, but ModbusSendWordData can also return positive device codes, so success
     ''' means equal to RET_OK, not different from RET_NG.

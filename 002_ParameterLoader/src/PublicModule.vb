@@ -296,7 +296,7 @@ Module PublicModule
     '/*      리턴:  "func arg1, arg2"                                               */
     '/*******************************************************************************/
     Public Function ConvFuncStr(fcode As Integer, arg1 As Integer, arg2 As Integer) As String
-        Dim buf As New Text.StringBuilder
+        Dim buf As New System.Text.StringBuilder
         buf.Append(FCodeToStr(fcode))
         ' Function codes map to FuncTbl entries from index 0, so 1001 is entry 0. The second
         ' argument is added only when that entry's arg2 flag is set.
