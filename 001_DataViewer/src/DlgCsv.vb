@@ -56,8 +56,8 @@ Public Class DlgCsv
         ElseIf RadioButton4.Checked = True Then
             ' Date comes from the date picker and time of day from the time picker; milliseconds
             ' are dropped, so only whole seconds are compared.
-            Dim stDate As New Date(Year(DatePick1.Value), Month(DatePick1.Value), Day(DatePick1.Value), Hour(TimePick1.Value), Minute(TimePick1.Value), Second(TimePick1.Value))
-            Dim edDate As New Date(Year(DatePick2.Value), Month(DatePick2.Value), Day(DatePick2.Value), Hour(TimePick2.Value), Minute(TimePick2.Value), Second(TimePick2.Value))
+            Dim stDate As New Date(Year(DatePick1.Value), Month(DatePick1.Value), Microsoft.VisualBasic.Day(DatePick1.Value), Hour(TimePick1.Value), Minute(TimePick1.Value), Second(TimePick1.Value))
+            Dim edDate As New Date(Year(DatePick2.Value), Month(DatePick2.Value), Microsoft.VisualBasic.Day(DatePick2.Value), Hour(TimePick2.Value), Minute(TimePick2.Value), Second(TimePick2.Value))
             Dim msg As String
 
             ' DateDiff returns the second date minus the first, so this rejects a start before the
