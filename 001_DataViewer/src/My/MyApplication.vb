@@ -1,6 +1,14 @@
 Namespace My
     Partial Friend Class MyApplication
 
+        Private Sub MyApplication_Startup(sender As Object, e As ApplicationServices.StartupEventArgs) Handles Me.Startup
+            ' The file named on the command line is opened once the main window is shown.
+            If e.CommandLine.Count > 0 Then
+                Dim file = e.CommandLine(0)
+                AddHandler FormMain.Shown, Sub() FormMain.OpenFileMdiChild(file)
+            End If
+        End Sub
+
         Private Sub MyApplication_StartupNextInstance(sender As Object, e As ApplicationServices.StartupNextInstanceEventArgs) Handles Me.StartupNextInstance
             If e.CommandLine.Count > 0 Then
                 ' Only the first argument is used; any further arguments are ignored.
