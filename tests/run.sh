@@ -1,6 +1,6 @@
 #!/bin/bash
 # Builds the programs and the tests, starts the stand-ins (stubs/start.sh) if there are any, and
-# runs the tests under a virtual X display. Exits non-zero when a build or a test fails.
+# runs the tests under a virtual X display (at most 30 minutes, so a modal box left open cannot hang CI). Exits non-zero when a build or a test fails.
 set -euo pipefail
 cd "$(dirname "$0")/.."
 
@@ -11,5 +11,5 @@ if [ -f stubs/start.sh ]; then
 fi
 
 export MONO_IOMAP=all
-xvfb-run -a mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe \
+timeout 1800 xvfb-run -a mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe \
     tests/bin/Debug/net48/Tests.dll
