@@ -496,7 +496,7 @@ Partial Public Class FormRecord
             For rcnt = 0 To 999
                 Dim newrow As New DataGridViewRow
                 newrow.CreateCells(DgvInst)
-                newrow.Height = 16
+                newrow.Height = 20
                 newrow.Height = AutoScaleCalHeight(newrow.Height, staticASFactor)
                 .Rows.Add(newrow)
                 .Rows(rcnt).Visible = False
@@ -576,7 +576,7 @@ Partial Public Class FormRecord
                         .Cells(1).Value = evtno      'alm no
                         .Cells(2).Value = CInt(fEvtRec(cnt).almlv)
                         .Cells(3).Value = almstr
-                        .Height = 16
+                        .Height = 20
                         .Height = AutoScaleCalHeight(.Height, staticASFactor)
                         DgvAlm.Rows.Add(NewRow1)
                         NewRow1.Dispose()
@@ -593,7 +593,7 @@ Partial Public Class FormRecord
                         .Cells(0).Value = datestr
                         .Cells(1).Value = PublicDefine.EvtTable(evttyp)
                         .Cells(2).Value = msg
-                        .Height = 16
+                        .Height = 20
                         .Height = AutoScaleCalHeight(.Height, staticASFactor)
                         DgvEvt.Rows.Add(NewRow3)
                         NewRow3.Dispose()
@@ -638,7 +638,7 @@ Partial Public Class FormRecord
                     ' The matched sample index is kept on the event and shown in column 3.
                     fEvtRec(cnt).ridx = digidx
                     .Cells(3).Value = digidx
-                    .Height = 16
+                    .Height = 20
                     .Height = AutoScaleCalHeight(.Height, staticASFactor)
                     DgvAll.Rows.Add(NewRow2)
                     NewRow2.Dispose()
@@ -707,7 +707,7 @@ Partial Public Class FormRecord
                             End If
                         Next
                         newrow.Cells(3).Value = chedat
-                        newrow.Height = 16
+                        newrow.Height = 20
                         newrow.Height = AutoScaleCalHeight(newrow.Height, staticASFactor)
                         DgvCmt.Rows.Add(newrow)
                         newrow.Dispose()

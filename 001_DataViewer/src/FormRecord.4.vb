@@ -500,7 +500,7 @@ Partial Public Class FormRecord
             With .ch(cno)
                 ' The top is always the bottom plus zoomY of the span, so the window width stays
                 ' fixed while scrolling.
-                GetRangeHi = CInt(Lo + (.rngH - .rngL) * zoomY)
+                GetRangeHi = CInt(Lo + (CInt(.rngH) - .rngL) * zoomY)
             End With
 
             For i = 0 To .grp(CurGrp).ch.Length - 1
