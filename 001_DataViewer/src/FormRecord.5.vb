@@ -385,13 +385,13 @@ Partial Public Class FormRecord
         End Try
     End Sub
 
-    Private Sub DgvCmt_CellMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub DgvCmt_CellMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DgvCmt.CellMouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             DgvCmt.ClearSelection()
             DgvCmt.Rows(e.RowIndex).Selected = True
         End If
     End Sub
-    Private Sub DgvCmt_EditingControlShowing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs)
+    Private Sub DgvCmt_EditingControlShowing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles DgvCmt.EditingControlShowing
         'TextBoxControl以外のコントロールが表示された時は、何もしない
         If TypeOf e.Control Is DataGridViewTextBoxEditingControl = False Then
             Exit Sub
