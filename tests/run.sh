@@ -11,5 +11,7 @@ if [ -f stubs/start.sh ]; then
 fi
 
 export MONO_IOMAP=all
+# DataViewer's kernel32 stand-in (libkernel32.so beside the exe) is found from xunit's shadow copies too.
+export LD_LIBRARY_PATH="$PWD/tests/bin/Debug/net48${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 xvfb-run -a mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe \
     tests/bin/Debug/net48/Tests.dll

@@ -263,9 +263,9 @@ Partial Public Class FormRecord
                     End With
                 Next
 
-                .prevfname = LineInput(fno)
-                .nextfname = LineInput(fno)
-                .mngfname = LineInput(fno)
+                .prevfname = LineInput(fno).Replace("""", "")
+                .nextfname = LineInput(fno).Replace("""", "")
+                .mngfname = LineInput(fno).Replace("""", "")
                 .fcnt = CInt(LineInput(fno))
                 ReDim .fname(.fcnt - 1)
                 For i = 0 To .fcnt - 1

@@ -288,8 +288,8 @@ Module PublicModule
 
     '指定パス名からディレクトリパスの取得
     Public Function GetDir(ByVal spath As String) As String
-        ' The trailing backslash lets callers append a file name directly.
-        Return Path.GetDirectoryName(spath) & "\"
+        ' The trailing separator lets callers append a file name directly.
+        Return Path.GetDirectoryName(spath) & Path.DirectorySeparatorChar
     End Function
 
     Public Sub SwapInt32(ByRef a1 As Byte, ByRef a2 As Byte, ByRef a3 As Byte, ByRef a4 As Byte)
