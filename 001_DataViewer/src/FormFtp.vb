@@ -19,6 +19,8 @@ Public Class FormFtp
     Private sURL As String
     Private VmNo As Integer
     Private sTitle As String
+    ' True once SetMethodRequiresCWD has set the flags, so PWD reports the folder of its URI.
+    Private Shared bPwdCwd As Boolean
 #End Region
 
     ''' <summary>
@@ -582,6 +584,14 @@ Public Class FormFtp
         ' removing them gives /pub.
         CurrentDir = _
         CurrentDir.Split(str, StringSplitOptions.RemoveEmptyEntries)(1).Replace("""", "")
+        ' Without the flags (Mono) PWD reports the login folder, so the URI's folder is added to it
+        ' as a CWD would: a path starting with "//" is absolute, any other is under the login folder.
+        Dim sPath As String = Uri.UnescapeDataString(New Uri(dirUri).AbsolutePath).Substring(1).TrimEnd("/"c)
+        If Not bPwdCwd AndAlso sPath.StartsWith("/") Then
+            CurrentDir = sPath
+        ElseIf Not bPwdCwd AndAlso sPath <> "" Then
+            CurrentDir = CurrentDir.TrimEnd("/"c) & "/" & sPath
+        End If
         '結果を返す
         Return CurrentDir
     End Function
@@ -827,12 +837,13 @@ Public Class FormFtp
     Private Shared Sub SetMethodRequiresCWD()
 
         ' This reads a private field of FtpWebRequest by name through reflection. GetField returns
-        ' Nothing when no such field exists, and the next step then throws, so this depends on the
-        ' internals of the framework version in use.
-        Dim methodInfo As Object = _
+        ' Nothing when no such field exists (Mono), and then no flag is set.
+        Dim methodField As System.Reflection.FieldInfo = _
         GetType(FtpWebRequest).GetField("m_MethodInfo", _
          System.Reflection.BindingFlags.NonPublic Or _
-         System.Reflection.BindingFlags.Instance).FieldType
+         System.Reflection.BindingFlags.Instance)
+        If methodField Is Nothing Then Exit Sub
+        Dim methodInfo As Object = methodField.FieldType
 
 
         ' KnownMethodInfo is static, so the flags changed below apply to every FtpWebRequest in
@@ -864,6 +875,7 @@ Public Class FormFtp
             flagsField.SetValue(Method, val)
 
         Next
+        bPwdCwd = True
 
     End Sub
 End Class
