@@ -230,8 +230,8 @@ Public Class FormFtp
         End If
 
         Dim sdir As String = TsText.Text
-        If sdir.LastIndexOf(Path.DirectorySeparatorChar) <> sdir.Length - 1 Then
-            sdir = sdir & Path.DirectorySeparatorChar
+        If sdir.LastIndexOf("\") <> sdir.Length - 1 Then
+            sdir = sdir & "\"
         End If
 
         Try
