@@ -43,7 +43,8 @@ Public Class FtpTests
         ' the first served sub-folder that holds two files, e.g. "/a/b"
         Dim srcDir As String = Directory.GetDirectories(FTP_SRC, "*", SearchOption.AllDirectories) _
             .OrderBy(Function(d) d, StringComparer.Ordinal) _
-            .First(Function(d) Directory.GetFiles(d).Count(Function(f) Not Path.GetFileName(f).StartsWith(".")) >= 2)
+            .FirstOrDefault(Function(d) Directory.GetFiles(d).Count(Function(f) Not Path.GetFileName(f).StartsWith(".")) >= 2)
+        Assert.True(srcDir IsNot Nothing, "stubs/ftp has no sub-folder with two files to serve")
         Dim segs As String() = srcDir.Substring(FTP_SRC.Length + 1).Split(Path.DirectorySeparatorChar)
         Dim names As String() = Directory.GetFiles(srcDir).Select(Function(f) Path.GetFileName(f)) _
             .Where(Function(n) Not n.StartsWith(".")).OrderBy(Function(n) n, StringComparer.Ordinal).Take(2).ToArray()
