@@ -36,8 +36,8 @@ Partial Public Class FormMain
         gPHflg = 0
 
         '/***  XMLファイル初期セットアップ 2021/10/23 ***/
-        Dim mySoureFXML = Application.StartupPath & "\" & FXML_SETING
-        Dim mySourFname = Application.StartupPath & "\" & FNAME_XML
+        Dim mySoureFXML = Path.Combine(Application.StartupPath, FXML_SETING)
+        Dim mySourFname = Path.Combine(Application.StartupPath, FNAME_XML)
 
         ' An executable path containing "SH2500" selects the pHmeter folder; any other path
         ' selects the Recorder folder.

@@ -73,6 +73,8 @@ Module PublicModule
     '/*  Setup and assign fileSecurity object to FILE
     '/*******************************************************************************/
     Public Sub AddFileSecurity(ByVal fname As String, ByVal account As String, ByVal rights As FileSystemRights, ByVal controlType As AccessControlType)
+        ' File ACLs exist only on Windows; elsewhere the file keeps its ordinary permissions.
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Exit Sub
         Dim fSecurity As FileSecurity = File.GetAccessControl(fname)
         Dim appId As System.Security.Principal.NTAccount = New System.Security.Principal.NTAccount(account)
         ' The rule is added to the existing rules, and none are removed. A missing file or an
