@@ -56,7 +56,7 @@ Partial Class DlgAbout
         'LogoPictureBox
         '
         resources.ApplyResources(Me.LogoPictureBox, "LogoPictureBox")
-        Me.LogoPictureBox.Image = Global.DataViewer.My.Resources.ResImage.VM
+        Me.LogoPictureBox.Image = CType(resources.GetObject("LogoPictureBox.Image"), System.Drawing.Image)
         Me.LogoPictureBox.Name = "LogoPictureBox"
         Me.TableLayoutPanel.SetRowSpan(Me.LogoPictureBox, 5)
         Me.LogoPictureBox.TabStop = False

@@ -29,7 +29,7 @@ Public NotInheritable Class DlgAbout
 
         LabelCompanyName.Text = My.Computer.Registry.GetValue(reg_location, "cn", "")
 
-        LabelVersion.Text = PublicDefine.GeneralTbl(3) + Space(1) + XmlModule.GetVersionXML()
+        LabelVersion.Text = PublicDefine.GeneralTbl(3) + Space(1) + GetVersionXML()
     End Sub
 
     Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
