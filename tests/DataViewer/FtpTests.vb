@@ -5,28 +5,10 @@ Imports DataViewer
 ' FTP download (FormFtp) against the recorder's FTP stand-in that stubs/start.sh starts:
 ' pyftpdlib on 127.0.0.1:21, user "user", password "pass", serving a copy of stubs/ftp.
 Public Class FtpTests
+    Implements IClassFixture(Of MainWindow)
 
     ' stubs/ftp in the checkout: the source of the folder the stand-in serves.
     Private Shared ReadOnly FTP_SRC As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "ftp"))
-
-    ' Closes the dialogs the form opens modally: DlgSelect keeps slot 1, DlgMsgBox is noted.
-    Private Shared Function AnswerDialogs(ByVal msgs As List(Of String)) As Timer
-        Dim tm As New Timer With {.Interval = 100}
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If TypeOf f Is DlgSelect Then
-                                        CType(f, DlgSelect).OK_Button.PerformClick()
-                                        Exit For
-                                    ElseIf TypeOf f Is DlgMsgBox Then
-                                        msgs.Add(CType(f, DlgMsgBox).LblMsg.Text)
-                                        f.DialogResult = DialogResult.OK
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-        Return tm
-    End Function
 
     ' A double-click on the grid row that shows the name.
     Private Shared Sub DoubleClickRow(ByVal frm As FormFtp, ByVal name As String)
@@ -51,15 +33,13 @@ Public Class FtpTests
         Dim dst As String = Path.Combine(Path.GetTempPath(), "ftptest-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dst)
 
-        Dim msgs As New List(Of String)
-        Dim tm As Timer = AnswerDialogs(msgs)
-        Dim main As FormMain = DataViewer.My.MyProject.Forms.FormMain
-        main.Show()
+        Dim main As FormMain = RecordHelp.Main()
         Dim frm As New FormFtp
         Try
             frm.Show(main)
+            Answer(Of DlgSelect)(Sub(d) d.OK_Button.PerformClick())
             frm.TsbConnect.PerformClick()
-            Assert.Empty(msgs)
+            Assert.Empty(Said)
             Assert.Contains(segs(0), frm.dgvList.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
 
             For Each s As String In segs
@@ -75,8 +55,9 @@ Public Class FtpTests
             For Each r As DataGridViewRow In frm.dgvList.Rows
                 r.Selected = names.Contains(CStr(r.Cells(1).Value))
             Next
+            Answer(Of DlgMsgBox)()
             frm.TsbDL.PerformClick()
-            Assert.Equal(New String() {GetXmlMsg(gCulture, "ftp", 4)}, msgs.ToArray())
+            Assert.Equal(New String() {GetXmlMsg(gCulture, "ftp", 4)}, Said.ToArray())
             For Each n As String In names
                 Assert.Equal(File.ReadAllBytes(Path.Combine(srcDir, n)), File.ReadAllBytes(Path.Combine(dst, n)))
             Next
@@ -85,10 +66,9 @@ Public Class FtpTests
             Assert.Equal(0, frm.dgvList.Rows.Count)
             Assert.False(frm.TsbDL.Enabled)
         Finally
-            tm.Dispose()
             frm.Close()
             frm.Dispose()
-            main.Close()
+            CloseAll()
             Directory.Delete(dst, True)
         End Try
     End Sub
@@ -96,26 +76,24 @@ Public Class FtpTests
     ' A wrong password: the FTP error message is shown and nothing is listed or can be downloaded.
     <Fact>
     Public Sub WrongPasswordShowsFtpError()
-        Dim msgs As New List(Of String)
-        Dim tm As Timer = AnswerDialogs(msgs)
-        Dim main As FormMain = DataViewer.My.MyProject.Forms.FormMain
-        main.Show()
+        Dim main As FormMain = RecordHelp.Main()
         Dim pass As String = gSetup(0).pass
         gSetup(0).pass = "wrong"
         Dim frm As New FormFtp
         Try
             frm.Show(main)
+            Answer(Of DlgSelect)(Sub(d) d.OK_Button.PerformClick())
+            Answer(Of DlgMsgBox)()
             frm.TsbConnect.PerformClick()
-            Assert.Equal(New String() {GetXmlMsg(gCulture, "ftp", 8)}, msgs.ToArray())
+            Assert.Equal(New String() {GetXmlMsg(gCulture, "ftp", 8)}, Said.ToArray())
             Assert.Equal(0, frm.dgvList.Rows.Count)
             Assert.False(frm.TsbDL.Enabled)
             Assert.False(frm.TsbConnect.Checked)
         Finally
             gSetup(0).pass = pass
-            tm.Dispose()
             frm.Close()
             frm.Dispose()
-            main.Close()
+            CloseAll()
         End Try
     End Sub
 
