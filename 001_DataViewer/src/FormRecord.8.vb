@@ -685,6 +685,9 @@ Partial Public Class FormRecord
                 g.ResetTransform()
 
                 Dim dst As Drawing.Rectangle = .PageBounds
+                ' Mono gives the portrait PageBounds for a landscape page; turned here so the fill
+                ' below does not cover the right part of the graph.
+                If .PageSettings.Landscape And dst.Width < dst.Height Then dst.Size = New Drawing.Size(dst.Height, dst.Width)
                 Dim src As Drawing.Rectangle = New Drawing.Rectangle(.MarginBounds.Left, .MarginBounds.Top, imgPrint.Width + 1, imgPrint.Height + 1)
                 Dim region As New Drawing.Region(dst)
                 ' The XOR of the page bounds and the margin area (one pixel larger than the image)
@@ -697,7 +700,8 @@ Partial Public Class FormRecord
                 MsgBoxEx(Me, ex.Message, MsgBoxStyle.Critical)
             End Try
 
-            g.Dispose()
+            ' e.Graphics belongs to the print controller, which still ends the page with it, so it is
+            ' not disposed here.
             If fLink.prt.typ = 0 Then                               'ｸﾞﾗﾌ印刷の場合
                 ' The job stops at the last page or at the requested ToPage, and the saved indices
                 ' are restored.
