@@ -9,6 +9,8 @@ dotnet build tests/Tests.vbproj -nologo -v q
 if [ -f stubs/start.sh ]; then
     bash stubs/start.sh
 fi
+# The printer stand-in (cupsd with a cups-pdf default queue) for the print test.
+bash stubs/printer.sh
 
 export MONO_IOMAP=all
 xvfb-run -a mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe \
