@@ -4,6 +4,9 @@
 # cups-pdf queue "PDF" as the default printer, which Mono's System.Drawing.Printing reaches through
 # libcups. Each job is written as a PDF file to the job owner's ~/PDF (/etc/cups/cups-pdf.conf),
 # e.g. /root/PDF when the program runs as root. Safe to run again: it only does what is missing.
+# The queue is raw: cups-pdf gets the PostScript as the program drew it. Through the driver's PPD,
+# CUPS's PostScript filter turns pages 2 and on a quarter when a job asks for landscape (Mono
+# asks so, and its pages are landscape already).
 set -euo pipefail
 
 if ! lpstat -r 2>/dev/null | grep -q "is running"; then
@@ -15,8 +18,8 @@ if ! lpstat -r 2>/dev/null | grep -q "is running"; then
     done
 fi
 
-if ! lpstat -p PDF >/dev/null 2>&1; then
-    lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd
+if ! lpstat -p PDF >/dev/null 2>&1 || [ -f /etc/cups/ppd/PDF.ppd ]; then
+    lpadmin -p PDF -E -v cups-pdf:/ -m raw
 fi
 if ! lpstat -d 2>/dev/null | grep -q ": PDF$"; then
     lpadmin -d PDF
