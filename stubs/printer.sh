@@ -4,9 +4,9 @@
 # cups-pdf queue "PDF" as the default printer, which Mono's System.Drawing.Printing reaches through
 # libcups. Each job is written as a PDF file to the job owner's ~/PDF (/etc/cups/cups-pdf.conf),
 # e.g. /root/PDF when the program runs as root. Safe to run again: it only does what is missing.
-# The queue is raw: cups-pdf gets the PostScript as the program drew it. Through the driver's PPD,
-# CUPS's PostScript filter turns pages 2 and on a quarter when a job asks for landscape (Mono
-# asks so, and its pages are landscape already).
+# The queue's PPD (the driver's, plus a pass-through filter line) hands the PostScript to cups-pdf
+# as the program drew it: through CUPS's pstops filter, a job that asks for landscape (Mono asks
+# so, and its pages are landscape already) comes out with pages 2 and on turned a quarter.
 set -euo pipefail
 
 if ! lpstat -r 2>/dev/null | grep -q "is running"; then
@@ -18,8 +18,12 @@ if ! lpstat -r 2>/dev/null | grep -q "is running"; then
     done
 fi
 
-if ! lpstat -p PDF >/dev/null 2>&1 || [ -f /etc/cups/ppd/PDF.ppd ]; then
-    lpadmin -p PDF -E -v cups-pdf:/ -m raw
+PASS='*cupsFilter: "application/postscript 0 -"'
+if ! grep -qsF "$PASS" /etc/cups/ppd/PDF.ppd; then
+    ppd=$(mktemp)
+    sed "/^\*PCFileName/a $PASS" /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd >"$ppd"
+    lpadmin -p PDF -E -v cups-pdf:/ -P "$ppd"
+    rm -f "$ppd"
 fi
 if ! lpstat -d 2>/dev/null | grep -q ": PDF$"; then
     lpadmin -d PDF
