@@ -9,6 +9,8 @@ dotnet build tests/Tests.vbproj -nologo -v q
 if [ -f stubs/start.sh ]; then
     bash stubs/start.sh
 fi
+# The printer stand-in (cupsd with a cups-pdf default queue) for the print test.
+bash stubs/printer.sh
 
 export MONO_IOMAP=all
 # DataViewer's kernel32 stand-in (libkernel32.so beside the exe) is found from xunit's shadow copies too.
