@@ -340,22 +340,11 @@ Partial Public Class FormChild
     End Sub
 
     ''' <summary>
-    ''' 表示グループのCH選択を反転する。１グループの表示CHは GRP_CH_CNT まで。
+    ''' 表示グループのCH選択を反転する
     ''' </summary>
     Private Sub ToggleGrpCh(ByVal col As Integer, ByVal row As Integer)
-        Dim i, cnt As Integer
-        Dim tag As Integer = CInt(dgvExGrp(col, row).Tag)
+        Dim tag As Integer = IIf(CInt(dgvExGrp(col, row).Tag) = 0, 1, 0)
 
-        If tag = 0 Then
-            cnt = 0
-            For i = 7 To dgvExGrp.ColumnCount - 1
-                If CInt(dgvExGrp(i, row).Tag) <> 0 Then cnt += 1
-            Next
-            If cnt >= GRP_CH_CNT Then Exit Sub
-            tag = 1
-        Else
-            tag = 0
-        End If
         dgvExGrp(col, row).Tag = tag
         dgvExGrp(col, row).Value = OnOffTable.Rows(tag)(0)
         ChangeActDispCH(tag, col, row)

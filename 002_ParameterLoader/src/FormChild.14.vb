@@ -504,51 +504,46 @@ Partial Public Class FormChild
     End Sub
 
     ''' <summary>
-    ''' Modbusマスタのデータタイプ（DataTypeTable）：0（なし）のときは小数点とレジスタ数が入力不可。
+    ''' Modbusマスタのデータタイプ（DataTypeTable）：浮動小数点（4）は小数点位置が入力不可。
     ''' </summary>
     Private Sub ChangeDataType(ByVal dtype As Integer, ByVal row As Integer)
-        SetCellAct(dgvExModMst(4, row), dtype <> 0)
-        SetCellAct(dgvExModMst(5, row), dtype <> 0)
+        SetCellAct(dgvExModMst(4, row), dtype <> 4)
     End Sub
 
     ''' <summary>
-    ''' プログラム表示の条件：1 は DI（番号は DI、警報番号なし）、その他は CH 警報（番号は CH、警報番号あり）。
-    ''' pH表示では pH 用の CH/DI 表を使う。
+    ''' プログラム表示の条件（item_cond）：0 なし（番号・警報番号とも不可）、1 警報（番号は CH、警報番号あり）、
+    ''' 2 DI（番号は DI、警報番号なし）。pH表示では pH 用の CH/DI 表を使う。
     ''' </summary>
     Private Sub ChangeActProgTim(ByVal cond As Integer)
         Dim idx As Integer = ComboProgNo.SelectedIndex
         Dim rec As Boolean = CType(ParentForm, FormMain).MenuDispRec.Checked
-        Dim di As Boolean = (cond = 1)
 
         ComboProgNo.Items.Clear()
-        If di Then
+        If cond = 2 Then
             ComboProgNo.Items.AddRange(IIf(rec, ProgDiTable, ProgPhDiTable))
         Else
             ComboProgNo.Items.AddRange(IIf(rec, ProgChTable, ProgPhChTable))
         End If
         ComboProgNo.SelectedIndex = Math.Min(idx, ComboProgNo.Items.Count - 1)
-        ComboProgAlm.Enabled = Not di
-        LblProgAlm.Enabled = Not di
+        ComboProgNo.Enabled = (cond = 1 Or cond = 2)
+        LblProgNo.Enabled = ComboProgNo.Enabled
+        ComboProgAlm.Enabled = (cond = 1)
+        LblProgAlm.Enabled = ComboProgAlm.Enabled
     End Sub
 #End Region
 
 #Region "コントロールイベント"
-    ' グループ操作の実行：0 は全CH OFF、n(1～) は CH(n-1)*12+1 ～ n*12 を ON（他は OFF）
+    ' グループ操作の実行（ds 16）：0 は全CH ON、1 は全CH OFF
     Private Sub BtnGrpExe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnGrpExe.Click
-        Dim i, tag As Integer
+        Dim i As Integer
         Dim row As Integer = ComboGrpNo.SelectedIndex
-        Dim act As Integer = ComboGrpAct.SelectedIndex
+        Dim tag As Integer = IIf(ComboGrpAct.SelectedIndex = 0, 1, 0)
 
-        If (row < 0) Or (act < 0) Then Exit Sub
-        For i = 0 To 47
-            If (act > 0) And (i \ GRP_CH_CNT = act - 1) Then
-                tag = 1
-            Else
-                tag = 0
-            End If
-            dgvExGrp(i + 7, row).Tag = tag
-            dgvExGrp(i + 7, row).Value = OnOffTable.Rows(tag)(0)
-            ChangeActDispCH(tag, i + 7, row)
+        If (row < 0) Or (ComboGrpAct.SelectedIndex < 0) Then Exit Sub
+        For i = 7 To dgvExGrp.ColumnCount - 1
+            dgvExGrp(i, row).Tag = tag
+            dgvExGrp(i, row).Value = OnOffTable.Rows(tag)(0)
+            ChangeActDispCH(tag, i, row)
         Next
         gEditFlg = True
     End Sub
