@@ -256,31 +256,9 @@ Partial Public Class FormChild
         cell.Style.SelectionForeColor = ColorTbl(cno).fgcl
     End Sub
 
-    ''' <summary>
-    ''' Alarm output cell: the DO number in Tag; 16 (no output) is shown as OnOffTable row 0.
-    ''' </summary>
-    Private Sub SetDoCell(ByVal cell As DataGridViewCell, ByVal dno As Integer)
-        cell.Tag = dno
-        If dno = 16 Then
-            cell.Value = OnOffTable.Rows(0)(0)
-        Else
-            cell.Value = dno
-        End If
-    End Sub
 #End Region
 
 #Region "Channel ChangeAct"
-    Private Sub SetCellAct(ByVal dgv As ClsDgvEx, ByVal col As Integer, ByVal row As Integer, ByVal act As Boolean)
-        With dgv.Item(col, row)
-            .ReadOnly = Not act
-            If act Then
-                .Style.BackColor = Color.White
-            Else
-                .Style.BackColor = Color.Gray
-            End If
-        End With
-    End Sub
-
     Private Function IsTcRange(ByVal typ As Integer) As Boolean
         ' 熱電対のレンジ名は "TC" で始まる（XmlfMsg.xml rng 1）
         Return InpTypTbl(typ).typ.StartsWith("TC")
@@ -291,15 +269,15 @@ Partial Public Class FormChild
     ''' </summary>
     Private Sub ChangeActRange(ByVal dgv As ClsDgvEx, ByVal typ As Integer, ByVal row As Integer)
         Dim act As Boolean = (InpTypTbl(typ).rngL <> InpTypTbl(typ).rngH)
-        SetCellAct(dgv, 5, row, act)
-        SetCellAct(dgv, 6, row, act)
+        SetCellAct(dgv(5, row), act)
+        SetCellAct(dgv(6, row), act)
     End Sub
 
     ''' <summary>
     ''' Burnout (column 1) applies to thermocouple ranges only.
     ''' </summary>
     Private Sub ChangeActBurnout(ByVal dgv As ClsDgvEx, ByVal typ As Integer, ByVal row As Integer)
-        SetCellAct(dgv, 1, row, IsTcRange(typ))
+        SetCellAct(dgv(1, row), IsTcRange(typ))
     End Sub
 
     ''' <summary>
@@ -308,8 +286,8 @@ Partial Public Class FormChild
     ''' </summary>
     Private Sub ChangeActRjc(ByVal dgv As ClsDgvEx, ByVal typ As Integer, ByVal row As Integer)
         Dim tc As Boolean = IsTcRange(typ)
-        SetCellAct(dgv, 2, row, tc)
-        SetCellAct(dgv, 3, row, tc AndAlso CInt(dgv(2, row).Value) = 2)
+        SetCellAct(dgv(2, row), tc)
+        SetCellAct(dgv(3, row), tc AndAlso CInt(dgv(2, row).Value) = 2)
     End Sub
 
     ''' <summary>
@@ -318,7 +296,7 @@ Partial Public Class FormChild
     Private Sub ChangeActScaling(ByVal dgv As ClsDgvEx, ByVal onoff As Integer, ByVal row As Integer)
         Dim c As Integer
         For c = 7 To 9
-            SetCellAct(dgv, c, row, onoff <> 0)
+            SetCellAct(dgv(c, row), onoff <> 0)
         Next
     End Sub
 
@@ -327,16 +305,16 @@ Partial Public Class FormChild
     ''' </summary>
     Private Sub ChangeActScaleFile(ByVal dgv As ClsDgvEx, ByVal gen As Integer, ByVal row As Integer)
         Dim co As Integer = ChColOfs(dgv)
-        SetCellAct(dgv, 15 + co, row, gen <> 0)
-        SetCellAct(dgv, 16 + co, row, gen <> 0)
+        SetCellAct(dgv(15 + co, row), gen <> 0)
+        SetCellAct(dgv(16 + co, row), gen <> 0)
     End Sub
 
     ''' <summary>
     ''' Alarm type OFF (0): its output (column before col) and value (col) are not used.
     ''' </summary>
     Private Sub ChangeActAlmVal(ByVal dgv As ClsDgvEx, ByVal act As Integer, ByVal col As Integer, ByVal row As Integer)
-        SetCellAct(dgv, col - 1, row, act <> 0)
-        SetCellAct(dgv, col, row, act <> 0)
+        SetCellAct(dgv(col - 1, row), act <> 0)
+        SetCellAct(dgv(col, row), act <> 0)
     End Sub
 #End Region
 
