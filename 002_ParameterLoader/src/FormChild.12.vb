@@ -79,7 +79,6 @@ Partial Public Class FormChild
             AddHandler .CellEnter, AddressOf DgvCh_CellEnter
             AddHandler .DataError, AddressOf DgvCh_DataError
             AddHandler .CellValidating, AddressOf DgvCh_CellValidating
-            AddHandler .CellValueChanged, AddressOf dgvEx_CellValueChanged
             AddHandler .GotFocus, AddressOf Dgv_GotFocus
             AddHandler .LostFocus, AddressOf Dgv_LostFocus
             AddHandler .CellMouseDown, AddressOf Dgv_CellMouseDown
