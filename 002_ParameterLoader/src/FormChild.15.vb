@@ -91,9 +91,9 @@ Partial Public Class FormChild
         dgvExMMGWrt_Initialize()
         dgvExMMEWrt_Initialize()
 
-        ' セル値変更で編集フラグ
-        For Each dgv As ClsDgvEx In New ClsDgvEx() {dgvExCh, dgvExCal, dgvExEdit, dgvExConst, dgvExQfrm, dgvExGrp, _
-                dgvExMsg, dgvExSpDO, dgvExUnit, dgvExFtp, dgvExJump, dgvExAiSys, dgvExAiCh, dgvExPhCh, dgvExPhAlm, _
+        ' セル値変更で編集フラグ（CH のグリッドは各初期化で設定）
+        For Each dgv As ClsDgvEx In New ClsDgvEx() {dgvExEdit, dgvExConst, dgvExQfrm, dgvExGrp, _
+                dgvExMsg, dgvExSpDO, dgvExUnit, dgvExFtp, dgvExJump, dgvExAiSys, dgvExPhCh, dgvExPhAlm, _
                 dgvExPhInt, dgvExPhErr, dgvExModMst, dgvExPDsp, dgvExMMWInf, dgvExMMRwrt, dgvExMMGWrt, dgvExMMEWrt}
             AddHandler dgv.CellValueChanged, AddressOf dgvEx_CellValueChanged
         Next
@@ -132,17 +132,6 @@ Partial Public Class FormChild
     End Sub
 
     ''' <summary>
-    ''' コンボボックス列にデータソースを設定
-    ''' </summary>
-    Private Sub SetDgvComboSource(ByVal dgv As ClsDgvEx, ByVal col As Integer, ByVal tbl As DataTable)
-        With CType(dgv.Columns(col), DataGridViewComboBoxColumn)
-            .DataSource = tbl
-            .DisplayMember = "Display"
-            .ValueMember = "Value"
-        End With
-    End Sub
-
-    ''' <summary>
     ''' FTPユーザー登録（ユーザー名、パスワード（表示は*、値はTag）、レベル）
     ''' </summary>
     Private Sub dgvExFtp_Initialize()
@@ -152,7 +141,7 @@ Partial Public Class FormChild
         AddTextBoxColumn(dgvExFtp, sTitle(0), dgaL, staticASFactor, 160)          'ユーザー名
         AddTextBoxColumn(dgvExFtp, sTitle(1), dgaL, staticASFactor, 160)          'パスワード
         AddComboBoxColumn(dgvExFtp, sTitle(2), dgaL, staticASFactor, 100)         'レベル
-        SetDgvComboSource(dgvExFtp, 2, FtpLvTable)
+        SetComboSource(dgvExFtp, 2, FtpLvTable)
         With dgvExFtp
             AddHandler .EditingControlShowing, AddressOf dgvExFtp_EditingControlShowing
             AddHandler .CellEndEdit, AddressOf dgvExFtp_CellEndEdit
@@ -184,9 +173,9 @@ Partial Public Class FormChild
         AddComboBoxColumn(dgvExAiSys, sTitle(1), dgaL, staticASFactor, 90)        '接続
         AddComboBoxColumn(dgvExAiSys, sTitle(2), dgaL, staticASFactor, 120)       '機種
         AddComboBoxColumn(dgvExAiSys, sTitle(3), dgaL, staticASFactor, 90)        'CH
-        SetDgvComboSource(dgvExAiSys, 1, ValidTable)
-        SetDgvComboSource(dgvExAiSys, 2, CnctTypTable)
-        SetDgvComboSource(dgvExAiSys, 3, CnctChTable)
+        SetComboSource(dgvExAiSys, 1, ValidTable)
+        SetComboSource(dgvExAiSys, 2, CnctTypTable)
+        SetComboSource(dgvExAiSys, 3, CnctChTable)
         With dgvExAiSys
             AddHandler .EditingControlShowing, AddressOf dgvExAiSys_EditingControlShowing
             AddHandler .CellEndEdit, AddressOf dgvExAiSys_CellEndEdit
@@ -212,8 +201,8 @@ Partial Public Class FormChild
         AddTextBoxColumn(dgvExPhCh, sTitle(6), dgaR, staticASFactor, 70)          'フィルタ
         AddComboBoxColumn(dgvExPhCh, sTitle(7), dgaL, staticASFactor, 100)        '演算種類
         AddTextBoxColumn(dgvExPhCh, sTitle(8), dgaR, staticASFactor, 80)          'シフト
-        SetDgvComboSource(dgvExPhCh, ClsDgvEx.COL_PHCH_SCALE_NO, SclNoTable)
-        SetDgvComboSource(dgvExPhCh, ClsDgvEx.COL_PHCH_REC_TYP, RecTypTable)
+        SetComboSource(dgvExPhCh, ClsDgvEx.COL_PHCH_SCALE_NO, SclNoTable)
+        SetComboSource(dgvExPhCh, ClsDgvEx.COL_PHCH_REC_TYP, RecTypTable)
         With dgvExPhCh
             AddHandler .CellClick, AddressOf dgvExPhCh_CellClick
             AddHandler .CellEnter, AddressOf dgvExPhCh_CellEnter
@@ -237,7 +226,7 @@ Partial Public Class FormChild
         AddTextBoxColumn(dgvExPhAlm, sTitle(1), dgaR, staticASFactor, 80)
         AddTextBoxColumn(dgvExPhAlm, sTitle(2), dgaR, staticASFactor, 80)
         AddTextBoxColumn(dgvExPhAlm, sTitle(3), dgaR, staticASFactor, 80)
-        SetDgvComboSource(dgvExPhAlm, 0, OnOffTable)
+        SetComboSource(dgvExPhAlm, 0, OnOffTable)
         With dgvExPhAlm
             AddHandler .CellEnter, AddressOf dgvExCombo_CellEnter
             AddHandler .DataError, AddressOf dgvExAll_DataError
@@ -256,7 +245,7 @@ Partial Public Class FormChild
         AddComboBoxColumn(dgvExPhInt, sTitle(0), dgaL, staticASFactor, 80)
         AddTextBoxColumn(dgvExPhInt, sTitle(1), dgaR, staticASFactor, 80)
         AddTextBoxColumn(dgvExPhInt, sTitle(2), dgaR, staticASFactor, 80)
-        SetDgvComboSource(dgvExPhInt, 0, OnOffTable)
+        SetComboSource(dgvExPhInt, 0, OnOffTable)
         With dgvExPhInt
             AddHandler .CellEnter, AddressOf dgvExPhInt_CellEnter
             AddHandler .DataError, AddressOf dgvExPhInt_DataError
@@ -444,18 +433,6 @@ Partial Public Class FormChild
 
     Private Sub dgvExUnit_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
         dgvExAll_CellEndEdit(sender, e)
-    End Sub
-
-    ''' <summary>
-    ''' DO番号セルの表示：Tagに番号、16（なし）はOnOffTableの先頭表示
-    ''' </summary>
-    Private Sub SetDoCell(ByVal cell As DataGridViewCell, ByVal dno As Integer)
-        cell.Tag = dno
-        If dno = 16 Then
-            cell.Value = OnOffTable.Rows(0)(0)
-        Else
-            cell.Value = dno
-        End If
     End Sub
 #End Region
 
