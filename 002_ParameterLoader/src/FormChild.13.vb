@@ -434,6 +434,18 @@ Partial Public Class FormChild
     Private Sub dgvExUnit_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
         dgvExAll_CellEndEdit(sender, e)
     End Sub
+
+    ''' <summary>
+    ''' DO番号セルの表示：Tagに番号、16（なし）はOnOffTableの先頭表示
+    ''' </summary>
+    Private Sub SetDoCell(ByVal cell As DataGridViewCell, ByVal dno As Integer)
+        cell.Tag = dno
+        If dno = 16 Then
+            cell.Value = OnOffTable.Rows(0)(0)
+        Else
+            cell.Value = dno
+        End If
+    End Sub
 #End Region
 
 #Region "Modbusマスタ"

@@ -53,8 +53,8 @@ Partial Public Class FormChild
             End With
         Next
         ' グループ１とSUBは常に使用（貼り付けと同じ）
-        SetCellAct(dgvExGrp, ClsDgvEx.COL_GRP_USE, 0, False)
-        SetCellAct(dgvExGrp, ClsDgvEx.COL_GRP_USE, 6, False)
+        SetCellAct(dgvExGrp(ClsDgvEx.COL_GRP_USE, 0), False)
+        SetCellAct(dgvExGrp(ClsDgvEx.COL_GRP_USE, 6), False)
 
         With gParamTbl.dspinf2
             ComboAutoChg.SelectedIndex = .dsp
@@ -451,6 +451,18 @@ Partial Public Class FormChild
 
 #Region "入力可否の切替え"
     ''' <summary>
+    ''' セルの入力可否と見た目（可：白、不可：グレー）
+    ''' </summary>
+    Private Sub SetCellAct(ByVal cell As DataGridViewCell, ByVal act As Boolean)
+        cell.ReadOnly = Not act
+        If act Then
+            cell.Style.BackColor = Color.White
+        Else
+            cell.Style.BackColor = Color.Gray
+        End If
+    End Sub
+
+    ''' <summary>
     ''' 表示グループのCHセル：ON はオレンジ、OFF は白
     ''' </summary>
     Private Sub ChangeActDispCH(ByVal tag As Integer, ByVal col As Integer, ByVal row As Integer)
@@ -469,8 +481,8 @@ Partial Public Class FormChild
         Dim alm As Boolean = (tmg = 2 Or tmg = 3)
         Dim di As Boolean = (tmg = 4 Or tmg = 5)
 
-        SetCellAct(dgvExMsg, 2, row, alm Or di)
-        SetCellAct(dgvExMsg, 3, row, alm)
+        SetCellAct(dgvExMsg(2, row), alm Or di)
+        SetCellAct(dgvExMsg(3, row), alm)
         ' pH表示ではDIは２点
         If di And Not CType(ParentForm, FormMain).MenuDispRec.Checked Then
             If PH_DI_CNT < dgvExMsg(2, row).Value Then
@@ -483,14 +495,14 @@ Partial Public Class FormChild
     ''' リモートAIの機種（CnctTypTable）：0 のときは CH 選択不可。
     ''' </summary>
     Private Sub ChangeActAiSys(ByVal typ As Integer, ByVal row As Integer)
-        SetCellAct(dgvExAiSys, 3, row, typ <> 0)
+        SetCellAct(dgvExAiSys(3, row), typ <> 0)
     End Sub
 
     ''' <summary>
     ''' Modbusマスタのデータタイプ（DataTypeTable）：浮動小数点（4）は小数点位置が入力不可。
     ''' </summary>
     Private Sub ChangeDataType(ByVal dtype As Integer, ByVal row As Integer)
-        SetCellAct(dgvExModMst, 4, row, dtype <> 4)
+        SetCellAct(dgvExModMst(4, row), dtype <> 4)
     End Sub
 
     ''' <summary>
