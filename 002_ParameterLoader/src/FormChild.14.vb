@@ -307,12 +307,7 @@ Partial Public Class FormChild
 
             For i = 0 To 1
                 dgvExPhCh(0, i).Value = .dsp(i).dtag
-                With dgvExPhCh(ClsDgvEx.COL_PHCH_NO, i)
-                    .Tag = gParamTbl.phinf.dsp(i).dcolor
-                    .Value = ColorTbl(.Tag).cname
-                    .Style.BackColor = ColorTbl(.Tag).bgcl
-                    .Style.ForeColor = ColorTbl(.Tag).fgcl
-                End With
+                SetColorCell(dgvExPhCh(ClsDgvEx.COL_PHCH_NO, i), .dsp(i).dcolor)
                 dgvExPhCh(2, i).Value = ShiftDecPt(CStr(.msr(i).sclL.sp), .msr(i).sclL.dp)
                 dgvExPhCh(3, i).Value = ShiftDecPt(CStr(.msr(i).sclH.sp), .msr(i).sclH.dp)
                 dgvExPhCh(4, i).Value = .msr(i).sclNo
