@@ -352,6 +352,8 @@ Partial Public Class FormChild
         Dim mydgv As ClsDgvEx = sender
         Try
             Select Case e.ColumnIndex
+                Case 1      'タイミング：入力可能セルを切替え
+                    ChangeActMsg(CInt(mydgv(1, e.RowIndex).Value), e.RowIndex)
                 Case 2, 3   'CH/DI番号、アラーム番号
                     mydgv(e.ColumnIndex, e.RowIndex).Value = Fix(Val(mydgv(e.ColumnIndex, e.RowIndex).Value))
             End Select
@@ -369,11 +371,7 @@ Partial Public Class FormChild
         e.Cancel = False
     End Sub
 
-    ' タイミング選択後に入力可能セルを切替え
     Private Sub dgvExMsg_CellValidated(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
-        If (e.RowIndex >= 0) And (e.ColumnIndex = 1) Then
-            ChangeActMsg(CInt(dgvExMsg(1, e.RowIndex).Value), e.RowIndex)
-        End If
     End Sub
 
     Private Sub dgvExMsg_CellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs)
