@@ -135,6 +135,9 @@ Public Class FormChildPagesTests
         End With
         Assert.False(gEditFlg)
 
+        ' what is saved comes from the screen, not from the tables the file was read into
+        gParamTbl.Initialize()
+        gSystemTbl.Initialize()
         Dim saved As Dictionary(Of String, String) = ReadDps(Save("pages.dps"))
         For Each kv In keys
             Assert.True(saved.ContainsKey(kv.Key), kv.Key)
