@@ -91,9 +91,9 @@ Partial Public Class FormChild
         dgvExMMGWrt_Initialize()
         dgvExMMEWrt_Initialize()
 
-        ' セル値変更で編集フラグ（CH のグリッドは各初期化で設定）
-        For Each dgv As ClsDgvEx In New ClsDgvEx() {dgvExEdit, dgvExConst, dgvExQfrm, dgvExGrp, _
-                dgvExMsg, dgvExSpDO, dgvExUnit, dgvExFtp, dgvExJump, dgvExAiSys, dgvExPhCh, dgvExPhAlm, _
+        ' セル値変更で編集フラグ
+        For Each dgv As ClsDgvEx In New ClsDgvEx() {dgvExCh, dgvExCal, dgvExEdit, dgvExConst, dgvExQfrm, dgvExGrp, _
+                dgvExMsg, dgvExSpDO, dgvExUnit, dgvExFtp, dgvExJump, dgvExAiSys, dgvExAiCh, dgvExPhCh, dgvExPhAlm, _
                 dgvExPhInt, dgvExPhErr, dgvExModMst, dgvExPDsp, dgvExMMWInf, dgvExMMRwrt, dgvExMMGWrt, dgvExMMEWrt}
             AddHandler dgv.CellValueChanged, AddressOf dgvEx_CellValueChanged
         Next
