@@ -126,7 +126,6 @@ Partial Public Class FormChild
                 ComboProgDisp.SelectedIndex = .dsp
                 ' 条件を先に設定（番号の選択肢が決まる）
                 ComboProgCond.SelectedIndex = .cond
-                ChangeActProgTim(.cond)
                 ComboProgNo.SelectedIndex = .no
                 ComboProgAlm.SelectedIndex = .alm
             End With
