@@ -408,6 +408,9 @@ Partial Public Class FormChild
 
     End Sub
     Private Sub Dgv_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' Under Mono a grid that has the focus when the program closes loses it after the child
+        ' has left its parent.
+        If Me.ParentForm Is Nothing Then Exit Sub
         CType(Me.ParentForm, FormMain).TbarCopy.Enabled = False
         CType(Me.ParentForm, FormMain).MenuEditCopy.Enabled = False
         CType(Me.ParentForm, FormMain).TbarPaste.Enabled = False

@@ -422,9 +422,16 @@ Partial Public Class FormChild
         End If
     End Sub
 
+    ''' <summary>
+    ''' The value before the edit, kept for DgvCh_CellEndEdit: Mono leaves edit mode before
+    ''' CellValidating, so CancelEdit there restores nothing.
+    ''' </summary>
+    Private bakChVal As Object
+
     Private Sub DgvCh_CellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs)
         Dim dgv As ClsDgvEx = DirectCast(sender, ClsDgvEx)
         Dim flg As Boolean
+        bakChVal = dgv(e.ColumnIndex, e.RowIndex).Value
         Try
             flg = ChkChValue(dgv, e.ColumnIndex, e.RowIndex, e.FormattedValue)
         Catch ex As Exception
@@ -442,6 +449,8 @@ Partial Public Class FormChild
         Dim co As Integer = ChColOfs(dgv)
 
         Try
+            ' 範囲外の値は編集前に戻す
+            If Not ChkChValue(dgv, col, row, dgv(col, row).Value) Then dgv(col, row).Value = bakChVal
             Select Case col - co
                 Case 2      'RJC
                     ChangeActRjc(dgv, CInt(dgv(0, row).Tag), row)
@@ -564,8 +573,12 @@ Partial Public Class FormChild
     Private Sub dgvExConst_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
         Dim dgv As ClsDgvEx = DirectCast(sender, ClsDgvEx)
         Try
-            ' 値は格納する整数、小数点は桁数
-            dgv(e.ColumnIndex, e.RowIndex).Value = Fix(Val(dgv(e.ColumnIndex, e.RowIndex).Value))
+            ' 値は格納する整数、小数点は桁数。範囲外は編集前に戻す（Monoでは CancelEdit が効かない）
+            If ChkConst(e.ColumnIndex, dgv(e.ColumnIndex, e.RowIndex).Value) Then
+                dgv(e.ColumnIndex, e.RowIndex).Value = Fix(Val(dgv(e.ColumnIndex, e.RowIndex).Value))
+            Else
+                dgv(e.ColumnIndex, e.RowIndex).Value = bakVal
+            End If
         Catch ex As Exception
             MsgBoxEx(Me, ex.Message, MsgBoxStyle.Critical)
         End Try
@@ -583,20 +596,23 @@ Partial Public Class FormChild
     End Sub
 
     Private Sub dgvExConst_CellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs)
-        Dim flg As Boolean = True
+        Dim dgv As ClsDgvEx = DirectCast(sender, ClsDgvEx)
+        Dim flg As Boolean
+        bakVal = CInt(Val(dgv(e.ColumnIndex, e.RowIndex).Value))
         Try
-            Select Case e.ColumnIndex
-                Case 0
-                    flg = CheckLoHi(e.FormattedValue, CInt(SHORT_MIN), CInt(SHORT_MAX))
-                Case 1
-                    flg = CheckLoHi(e.FormattedValue, 0, FMT_DP.Length - 1)
-            End Select
+            flg = ChkConst(e.ColumnIndex, e.FormattedValue)
         Catch ex As Exception
             MsgBoxEx(Me, ex.Message, MsgBoxStyle.Critical)
             flg = False
         End Try
-        If flg = False Then DirectCast(sender, ClsDgvEx).CancelEdit()
+        If flg = False Then dgv.CancelEdit()
     End Sub
+
+    '定数：値は ±32000、小数点は 0～4
+    Private Function ChkConst(ByVal col As Integer, ByVal x As Object) As Boolean
+        If col = 0 Then Return CheckLoHi(x, CInt(SHORT_MIN), CInt(SHORT_MAX))
+        Return CheckLoHi(x, 0, FMT_DP.Length - 1)
+    End Function
 #End Region
 
     ''' <summary>
@@ -641,11 +657,9 @@ Partial Public Class FormChild
 
         ' 定数
         For i = 0 To dgvExConst.RowCount - 1
-            If Not CheckLoHi(dgvExConst(0, i).Value, CInt(SHORT_MIN), CInt(SHORT_MAX)) Then
-                Return ChkErr(dgvExConst, 0, i, 13)
-            ElseIf Not CheckLoHi(dgvExConst(1, i).Value, 0, FMT_DP.Length - 1) Then
-                Return ChkErr(dgvExConst, 1, i, 13)
-            End If
+            For c As Integer = 0 To 1
+                If Not ChkConst(c, dgvExConst(c, i).Value) Then Return ChkErr(dgvExConst, c, i, 13)
+            Next
         Next
 
         ' IPアドレス（自局とサブネットは必須、他は空欄可）
