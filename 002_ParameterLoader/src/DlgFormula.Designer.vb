@@ -106,14 +106,14 @@ Partial Class DlgFormula
         '
         'OK_Button
         '
-        Me.OK_Button.Location = New System.Drawing.Point(440, 248)
+        Me.OK_Button.Location = New System.Drawing.Point(504, 248)
         Me.OK_Button.Name = "OK_Button"
         Me.OK_Button.Size = New System.Drawing.Size(80, 26)
         '
         'Cancel_Button
         '
         Me.Cancel_Button.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.Cancel_Button.Location = New System.Drawing.Point(528, 248)
+        Me.Cancel_Button.Location = New System.Drawing.Point(592, 248)
         Me.Cancel_Button.Name = "Cancel_Button"
         Me.Cancel_Button.Size = New System.Drawing.Size(80, 26)
         '
@@ -122,7 +122,7 @@ Partial Class DlgFormula
         Me.AcceptButton = Me.OK_Button
         Me.CancelButton = Me.Cancel_Button
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.ClientSize = New System.Drawing.Size(620, 286)
+        Me.ClientSize = New System.Drawing.Size(684, 286)
         Me.Controls.Add(Me.LblCh)
         Me.Controls.Add(Me.GrpInp)
         Me.Controls.Add(Me.GrpOpe)

@@ -76,7 +76,7 @@ Public Class DlgFormula
             .AutoGenerateColumns = False
             .TopLeftHeaderCell.Value = GeneralTbl(1)
             .Location = New Point(12, 36)
-            .Size = New Size(596, 134)
+            .Size = New Size(660, 134)
         End With
         Controls.Add(dgvFrm)
         AddTextBoxColumn(dgvFrm, ttl(1), DataGridViewContentAlignment.MiddleLeft, fac, 130)     '入力1
