@@ -56,6 +56,36 @@ Public Class ClsDgvEx
     Public Const COL_MODMST_MODREG As Integer = 2
     Public Const COL_MODMST_DATATYPE As Integer = 3
 
+    ' Off Windows (Mono) a combo cell shows its own value (0, 1...) and its editor opens on the first
+    ' item; show and select the DataSource row of the value, as .NET does.
+    Protected Overrides Sub OnCellFormatting(ByVal e As DataGridViewCellFormattingEventArgs)
+        Dim r As Integer = ComboRow(e.ColumnIndex, e.Value)
+        If r >= 0 Then
+            With CType(Me.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+                e.Value = CType(.DataSource, DataTable).Rows(r)(.DisplayMember)
+            End With
+            e.FormattingApplied = True
+        End If
+        MyBase.OnCellFormatting(e)
+    End Sub
+
+    Protected Overrides Sub OnEditingControlShowing(ByVal e As DataGridViewEditingControlShowingEventArgs)
+        Dim r As Integer = ComboRow(Me.CurrentCell.ColumnIndex, Me.CurrentCell.Value)
+        If r >= 0 AndAlso TypeOf e.Control Is ComboBox Then CType(e.Control, ComboBox).SelectedIndex = r
+        MyBase.OnEditingControlShowing(e)
+    End Sub
+
+    Private Function ComboRow(ByVal col As Integer, ByVal value As Object) As Integer
+        If Environment.OSVersion.Platform = PlatformID.Win32NT OrElse col < 0 OrElse value Is Nothing OrElse IsDBNull(value) Then Return -1
+        Dim cc As DataGridViewComboBoxColumn = TryCast(Me.Columns(col), DataGridViewComboBoxColumn)
+        If cc Is Nothing OrElse Not TypeOf cc.DataSource Is DataTable Then Return -1
+        Dim tbl As DataTable = CType(cc.DataSource, DataTable)
+        For i As Integer = 0 To tbl.Rows.Count - 1
+            If CStr(tbl.Rows(i)(cc.ValueMember)) = CStr(value) Then Return i
+        Next
+        Return -1
+    End Function
+
     Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
         If (keyData And Keys.KeyCode) = Keys.Enter Then
             Me.EndEdit()
