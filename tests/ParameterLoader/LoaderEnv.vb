@@ -23,16 +23,18 @@ Friend Module LoaderEnv
         WorkDir = Path.Combine(Path.GetTempPath(), "pltest-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(WorkDir)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", WorkDir)
+        ' No file named on the command line.
+        gSetupPath = ""
         For Each f As String In {"XmlSetting.xml", "XmlfMsg.xml"}
             File.Copy(Path.Combine(SrcDir, f), Path.Combine(Application.StartupPath, f), True)
         Next
-        ' FormMain.New turns these names into per-user paths.
-        FXML_SETING = "XmlSetting.xml"
-        FNAME_XML = "XmlfMsg.xml"
     End Sub
 
     Friend Function StartMain(Optional ByVal newFolder As Boolean = True) As FormMain
         If newFolder Then NewUserFolder()
+        ' FormMain.New turns these names into per-user paths.
+        FXML_SETING = "XmlSetting.xml"
+        FNAME_XML = "XmlfMsg.xml"
         Msgs = New MsgWatch
         Dim frm As New FormMain
         frm.Show()
@@ -67,7 +69,8 @@ Friend Module LoaderEnv
     Friend Sub AnswerFileDialog(ByVal fname As String)
         Answer(Of Form)(
             Sub(f)
-                f.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox)).Text = fname
+                ' The file name box is the upper of the two plain combo boxes.
+                f.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) c.Top).First().Text = fname
                 DirectCast(f.AcceptButton, Button).PerformClick()
             End Sub,
             Function(f) f.GetType().Name = "DialogForm")
@@ -94,6 +97,19 @@ Friend Module LoaderEnv
         Dim p As String = Path.Combine(WorkDir, name)
         File.WriteAllBytes(p, body.Concat(crc).ToArray())
         Return p
+    End Function
+
+    ''' <summary>
+    ''' A file as the program writes it (Save of what is shown), with these lines changed or added.
+    ''' </summary>
+    Friend Function ProgramFile(ByVal frm As FormMain, ByVal name As String, ByVal ParamArray changes As String()) As String
+        gSetupPath = Path.Combine(WorkDir, name)
+        frm.MenuFileSave.PerformClick()
+        Dim d As Dictionary(Of String, String) = ReadDps(gSetupPath)
+        For Each c As String In changes
+            d(c.Substring(0, 10)) = c.Substring(11)
+        Next
+        Return WriteDps(name, d.Select(Function(kv) kv.Key & "," & kv.Value).ToArray())
     End Function
 
     ''' <summary>The file's lines (code page 932), the CRC line checked and left out.</summary>

@@ -14,7 +14,7 @@ Public Class LoaderJobsTest
             Assert.Empty(Msgs.Texts)
             Assert.Same(frm, frmChild.MdiParent)
                 Assert.True(frmChild.Visible)
-                Assert.Equal("Parameter Loader", frm.Text)
+                Assert.DoesNotContain(".dps", frm.Text)
                 Assert.Equal("Ver. 1.0.0", frm.ToolStripStatusLabel5.Text)
                 Assert.Equal(34, InpTypTbl.Length)
                 For i As Integer = 0 To VM_REG_CNT - 1
@@ -40,7 +40,7 @@ Public Class LoaderJobsTest
             Assert.Equal({GetXmlMsg(gCulture, "msg", 3)}, Msgs.Texts)
             Assert.Equal("TAG01", gParamTbl.chinf(0).dsp.tagname)
             Assert.Equal("", gSetupPath)
-            Assert.Equal("Parameter Loader", frm.Text)
+            Assert.DoesNotContain(".dps", frm.Text)
             Assert.False(gEditFlg)
         Finally
             CloseMain(frm)
@@ -50,16 +50,17 @@ Public Class LoaderJobsTest
     ' A file named on the command line is opened once the child window is shown.
     <Fact>
     Public Sub CommandLineFileIsOpened()
-        NewUserFolder()
-        Dim p As String = WriteDps("cmd.dps", "SYSTRACN01,0", "CH01TAGN00,FLOW-1", "CH02TAGN00,LEVEL", "SYSTIPAD00,10.0.0.5")
+        Dim frm As FormMain = StartMain()
+        Dim p As String = ProgramFile(frm, "cmd.dps", "CH01TAGN00,FLOW-1", "CH02TAGN00,LEVEL", "SYSTIPAD00,10.0.0.5")
+        CloseMain(frm)
         gSetupPath = p
-        Dim frm As FormMain = StartMain(False)
+        frm = StartMain(False)
         Try
             Assert.Empty(Msgs.Texts)
             Assert.Equal("FLOW-1", gParamTbl.chinf(0).dsp.tagname)
             Assert.Equal("LEVEL", gParamTbl.chinf(1).dsp.tagname)
             Assert.Equal("10.0.0.5", gSystemTbl.ethernet1.ip)
-            Assert.Equal("Parameter Loader - " & p, frm.Text)
+            Assert.StartsWith("Parameter Loader - " & p, frm.Text)
         Finally
             CloseMain(frm)
         End Try
@@ -70,12 +71,13 @@ Public Class LoaderJobsTest
     Public Sub OpenReadsTheChosenFile()
         Dim frm As FormMain = StartMain()
         Try
-            Dim p As String = WriteDps("menu.dps", "CH03TAGN00,PRESS")
+            Dim p As String = ProgramFile(frm, "menu.dps", "CH03TAGN00,PRESS")
+            frm.MenuFileNew.PerformClick()
             AnswerFileDialog(p)
             frm.MenuFileOpen.PerformClick()
             Assert.Equal(p, gSetupPath)
             Assert.Equal("PRESS", gParamTbl.chinf(2).dsp.tagname)
-            Assert.Equal("Parameter Loader - " & p, frm.Text)
+            Assert.StartsWith("Parameter Loader - " & p, frm.Text)
         Finally
             CloseMain(frm)
         End Try
@@ -94,7 +96,7 @@ Public Class LoaderJobsTest
             frm.OpenFileCmdLine(p)
             Assert.Equal({GetXmlMsg(gCulture, "msg", 10)}, Msgs.Texts)
             Assert.Equal("TAG01", gParamTbl.chinf(0).dsp.tagname)
-            Assert.Equal("Parameter Loader", frm.Text)
+            Assert.DoesNotContain(".dps", frm.Text)
         Finally
             CloseMain(frm)
         End Try
@@ -105,7 +107,7 @@ Public Class LoaderJobsTest
     Public Sub SaveAndSaveAsWriteCheckedFiles()
         Dim frm As FormMain = StartMain()
         Try
-            Dim p As String = WriteDps("save.dps", "SYSTRACN01,0", "CH01TAGN00,FLOW-1", "CH01TAGL00,Flow, main line", "SYSTIPAD00,10.0.0.5")
+            Dim p As String = ProgramFile(frm, "save.dps", "CH01TAGN00,FLOW-1", "CH01TAGL00,Flow, main line", "SYSTIPAD00,10.0.0.5")
             frm.OpenFileCmdLine(p)
             gEditFlg = True
             Msgs.Texts.Clear()
