@@ -38,7 +38,7 @@ Partial Class DlgMsgBox
         Me.BtnRet3.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.BtnRet3.Location = New System.Drawing.Point(175, 3)
         Me.BtnRet3.Name = "BtnRet3"
-        Me.BtnRet3.Size = New System.Drawing.Size(80, 21)
+        Me.BtnRet3.Size = New System.Drawing.Size(80, 23)
         Me.BtnRet3.TabIndex = 2
         Me.BtnRet3.Text = "3"
         '
@@ -47,7 +47,7 @@ Partial Class DlgMsgBox
         Me.BtnRet1.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.BtnRet1.Location = New System.Drawing.Point(3, 3)
         Me.BtnRet1.Name = "BtnRet1"
-        Me.BtnRet1.Size = New System.Drawing.Size(80, 21)
+        Me.BtnRet1.Size = New System.Drawing.Size(80, 23)
         Me.BtnRet1.TabIndex = 0
         Me.BtnRet1.Text = "1"
         '
@@ -57,7 +57,7 @@ Partial Class DlgMsgBox
         Me.BtnRet2.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.BtnRet2.Location = New System.Drawing.Point(89, 3)
         Me.BtnRet2.Name = "BtnRet2"
-        Me.BtnRet2.Size = New System.Drawing.Size(80, 21)
+        Me.BtnRet2.Size = New System.Drawing.Size(80, 23)
         Me.BtnRet2.TabIndex = 1
         Me.BtnRet2.Text = "2"
         '
