@@ -47,7 +47,7 @@ Friend Module LoaderEnv
     End Sub
 
     ''' <summary>Runs act on the next shown dialog of type T (once), or the next one pick accepts.</summary>
-    Friend Sub Answer(Of T As Form)(ByVal act As Action(Of T), Optional ByVal pick As Func(Of Form, Boolean) = Nothing)
+    Friend Sub AnswerDialog(Of T As Form)(ByVal act As Action(Of T), Optional ByVal pick As Func(Of Form, Boolean) = Nothing)
         Dim tmr As New Timer With {.Interval = 50}
         AddHandler tmr.Tick,
             Sub()
@@ -65,7 +65,7 @@ Friend Module LoaderEnv
 
     ''' <summary>Types the path into the next file dialog (Mono's own form) and presses its OK button.</summary>
     Friend Sub AnswerFileDialog(ByVal fname As String)
-        Answer(Of Form)(
+        AnswerDialog(Of Form)(
             Sub(f)
                 f.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox)).Text = fname
                 DirectCast(f.AcceptButton, Button).PerformClick()

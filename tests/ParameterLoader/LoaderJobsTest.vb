@@ -136,7 +136,7 @@ Public Class LoaderJobsTest
     Public Sub OptionsKeepAChangedSlot()
         Dim frm As FormMain = StartMain()
         Try
-            Answer(Of DlgOption)(
+            AnswerDialog(Of DlgOption)(
                 Sub(d)
                     d.DgvSetup(0, 2).Value = "5"
                     d.DgvSetup(1, 2).Value = "127.0.0.3"
@@ -164,7 +164,7 @@ Public Class LoaderJobsTest
         Dim frm As FormMain = StartMain()
         Try
             Dim name As String = Nothing, ver As String = Nothing
-            Answer(Of DlgAbout)(
+            AnswerDialog(Of DlgAbout)(
                 Sub(d)
                     name = d.LabelProductName.Text
                     ver = d.LabelVersion.Text
