@@ -72,7 +72,24 @@ Public Class ClsDgvEx
     Protected Overrides Sub OnEditingControlShowing(ByVal e As DataGridViewEditingControlShowingEventArgs)
         Dim r As Integer = ComboRow(Me.CurrentCell.ColumnIndex, Me.CurrentCell.Value)
         If r >= 0 AndAlso TypeOf e.Control Is ComboBox Then CType(e.Control, ComboBox).SelectedIndex = r
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT AndAlso TypeOf e.Control Is ComboBox Then
+            RemoveHandler CType(e.Control, ComboBox).SelectionChangeCommitted, AddressOf ComboEditor_Committed
+            AddHandler CType(e.Control, ComboBox).SelectionChangeCommitted, AddressOf ComboEditor_Committed
+        End If
         MyBase.OnEditingControlShowing(e)
+    End Sub
+
+    ' Off Windows (Mono) the editor's text is committed as the cell value, which fails for a value
+    ' column; put the DataSource value of the chosen row in the cell and end the edit without it
+    ' (Mono's CancelEdit raises no CellEndEdit, so raise it here).
+    Private Sub ComboEditor_Committed(ByVal sender As Object, ByVal e As EventArgs)
+        Dim cb As ComboBox = CType(sender, ComboBox)
+        If Me.CurrentCell Is Nothing OrElse cb.SelectedIndex < 0 Then Exit Sub
+        Dim cc As DataGridViewComboBoxColumn = TryCast(Me.Columns(Me.CurrentCell.ColumnIndex), DataGridViewComboBoxColumn)
+        If cc Is Nothing OrElse Not TypeOf cc.DataSource Is DataTable Then Exit Sub
+        Me.CurrentCell.Value = CType(cc.DataSource, DataTable).Rows(cb.SelectedIndex)(cc.ValueMember)
+        Me.CancelEdit()
+        Me.OnCellEndEdit(New DataGridViewCellEventArgs(Me.CurrentCell.ColumnIndex, Me.CurrentCell.RowIndex))
     End Sub
 
     Private Function ComboRow(ByVal col As Integer, ByVal value As Object) As Integer

@@ -207,10 +207,15 @@ Public Class FormChildPagesTests
                 Assert.Equal(tmg(i) < 2 Or tmg(i) > 3, .Item(3, i).ReadOnly)
                 Assert.Equal(If(.Item(3, i).ReadOnly, Color.Gray, Color.White), .Item(3, i).Style.BackColor)
             Next
-            ' chosen in the grid: applied when the edit ends
+            ' chosen in the grid's combo: committed and applied when the choice is made
+            frmChild.TabSelect.SelectedTab = frmChild.TpMenu7
             .CurrentCell = .Item(1, 0)
-            .Item(1, 0).Value = 2
-            Handler("dgvExMsg_CellEndEdit").Invoke(frmChild, {frmChild.dgvExMsg, New DataGridViewCellEventArgs(1, 0)})
+            Assert.True(.BeginEdit(False))
+            Dim cb As ComboBox = CType(.EditingControl, ComboBox)
+            cb.SelectedIndex = 2
+            GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(cb, {EventArgs.Empty})
+            .EndEdit()
+            Assert.Equal(2, .Item(1, 0).Value)
             Assert.False(.Item(3, 0).ReadOnly)
         End With
     End Sub
