@@ -629,6 +629,7 @@ Partial Public Class FormChild
     ''' タブページの表示／非表示（after の次に挿入）
     ''' </summary>
     Private Sub ShowTabPage(ByVal tp As TabPage, ByVal after As TabPage, ByVal show As Boolean)
+        Dim cur As TabPage = TabSelect.SelectedTab
         With TabSelect.TabPages
             If show Then
                 If Not .Contains(tp) Then .Insert(.IndexOf(after) + 1, tp)
@@ -636,6 +637,8 @@ Partial Public Class FormChild
                 .Remove(tp)
             End If
         End With
+        ' 選択中のページを選び直す（前に挿入・削除すると見出しがずれる）
+        If (cur IsNot Nothing) AndAlso (cur IsNot tp) Then TabSelect.SelectedTab = cur
     End Sub
 #End Region
 
