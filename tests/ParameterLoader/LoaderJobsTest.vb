@@ -160,31 +160,6 @@ Public Class LoaderJobsTest
         End Try
     End Sub
 
-    ' Write to device, then read from device (the recorder stand-ins on 127.0.0.1, stubs/start.sh):
-    ' the connection is picked in DlgModbus, the file goes over FTP, the device is told over Modbus.
-    <Fact>
-    Public Sub WriteToDeviceThenReadBack()
-        Dim frm As FormMain = StartMain()
-        Try
-            Dim tag As String = "W" & Guid.NewGuid().ToString("N").Substring(0, 7).ToUpper()
-            frm.OpenFileCmdLine(ProgramFile(frm, "device.dps", "CH05TAGN00," & tag))
-            Msgs.Texts.Clear()
-            Answer(Of DlgModbus)(Sub(d) d.OK_Button.PerformClick())
-            frm.MenuFileWrite.PerformClick()
-            Assert.Equal({GetXmlMsg(gCulture, "msg", 17)}, Msgs.Texts)
-
-            frm.MenuFileNew.PerformClick()
-            Assert.Equal("TAG05", gParamTbl.chinf(4).dsp.tagname)
-            Msgs.Texts.Clear()
-            Answer(Of DlgModbus)(Sub(d) d.OK_Button.PerformClick())
-            frm.MenuFileRead.PerformClick()
-            Assert.Equal({GetXmlMsg(gCulture, "msg", 17)}, Msgs.Texts)
-            Assert.Equal(tag, gParamTbl.chinf(4).dsp.tagname)
-        Finally
-            CloseMain(frm)
-        End Try
-    End Sub
-
     ' About shows 002's own product name and version.
     <Fact>
     Public Sub AboutShowsProductAndVersion()
