@@ -76,8 +76,8 @@ Partial Public Class FormChild
             AddHandler .CellBeginEdit, AddressOf DgvCh_CellBeginEdit
             AddHandler .EditingControlShowing, AddressOf DgvCh_EditingControlShowing
             AddHandler .CellEndEdit, AddressOf DgvCh_CellEndEdit
-            AddHandler .CellEnter, AddressOf DgvCh_CellEnter
-            AddHandler .DataError, AddressOf DgvCh_DataError
+            AddHandler .CellEnter, AddressOf dgvExPhAlm_CellEnter
+            AddHandler .DataError, AddressOf dgvExPhAlm_DataError
             AddHandler .CellValidating, AddressOf DgvCh_CellValidating
             AddHandler .GotFocus, AddressOf Dgv_GotFocus
             AddHandler .LostFocus, AddressOf Dgv_LostFocus
@@ -388,20 +388,6 @@ Partial Public Class FormChild
             Case 0, 10, 13, 24, 27, 30, 33  'ダイアログで設定する列
                 e.Cancel = True
         End Select
-    End Sub
-
-    Private Sub DgvCh_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
-        'ComboBoxセルでのF4キー操作用
-        Dim dgv As ClsDgvEx = DirectCast(sender, ClsDgvEx)
-        If actflg = 1 Then
-            If TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
-                SendKeys.Send("{F4}")
-            End If
-        End If
-    End Sub
-
-    Private Sub DgvCh_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
-        e.Cancel = False
     End Sub
 
     Private Sub DgvCh_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs)

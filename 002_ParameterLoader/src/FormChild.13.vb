@@ -145,8 +145,8 @@ Partial Public Class FormChild
         With dgvExFtp
             AddHandler .EditingControlShowing, AddressOf dgvExFtp_EditingControlShowing
             AddHandler .CellEndEdit, AddressOf dgvExFtp_CellEndEdit
-            AddHandler .CellEnter, AddressOf dgvExCombo_CellEnter
-            AddHandler .DataError, AddressOf dgvExAll_DataError
+            AddHandler .CellEnter, AddressOf dgvExPhAlm_CellEnter
+            AddHandler .DataError, AddressOf dgvExPhAlm_DataError
         End With
     End Sub
 
@@ -179,8 +179,8 @@ Partial Public Class FormChild
         With dgvExAiSys
             AddHandler .EditingControlShowing, AddressOf dgvExAiSys_EditingControlShowing
             AddHandler .CellEndEdit, AddressOf dgvExAiSys_CellEndEdit
-            AddHandler .CellEnter, AddressOf dgvExCombo_CellEnter
-            AddHandler .DataError, AddressOf dgvExAll_DataError
+            AddHandler .CellEnter, AddressOf dgvExPhAlm_CellEnter
+            AddHandler .DataError, AddressOf dgvExPhAlm_DataError
             AddHandler .CellValidating, AddressOf dgvExAiSys_CellValidating
         End With
     End Sub
@@ -228,8 +228,8 @@ Partial Public Class FormChild
         AddTextBoxColumn(dgvExPhAlm, sTitle(3), dgaR, staticASFactor, 80)
         SetComboSource(dgvExPhAlm, 0, OnOffTable)
         With dgvExPhAlm
-            AddHandler .CellEnter, AddressOf dgvExCombo_CellEnter
-            AddHandler .DataError, AddressOf dgvExAll_DataError
+            AddHandler .CellEnter, AddressOf dgvExPhAlm_CellEnter
+            AddHandler .DataError, AddressOf dgvExPhAlm_DataError
             AddHandler .CellValidating, AddressOf dgvExPhAlm_CellValidating
             AddHandler .CellEndEdit, AddressOf dgvExPhAlm_CellEndEdit
         End With
@@ -256,21 +256,6 @@ Partial Public Class FormChild
 #End Region
 
 #Region "DGVイベント"
-    ' ComboBoxセルでのF4キー操作用（各グリッド共通）
-    Private Sub dgvExCombo_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
-        Dim dgv As ClsDgvEx = sender
-        If actflg = 1 Then
-            If TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
-                SendKeys.Send("{F4}")
-            End If
-        End If
-    End Sub
-
-    ' 既定のエラーダイアログを出さない
-    Private Sub dgvExAll_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
-        e.Cancel = False
-    End Sub
-
     ' 編集終了（TextBoxカット＆ペースト用の解放）
     Private Sub dgvExAll_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
         If dgvText IsNot Nothing Then
@@ -302,7 +287,7 @@ Partial Public Class FormChild
     End Sub
 
     Private Sub dgvExGrp_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
-        dgvExCombo_CellEnter(sender, e)
+        dgvExPhAlm_CellEnter(sender, e)
     End Sub
 
     Private Sub dgvExGrp_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
@@ -364,7 +349,7 @@ Partial Public Class FormChild
     End Sub
 
     Private Sub dgvExMsg_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
-        dgvExCombo_CellEnter(sender, e)
+        dgvExPhAlm_CellEnter(sender, e)
     End Sub
 
     Private Sub dgvExMsg_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
@@ -468,7 +453,7 @@ Partial Public Class FormChild
     End Sub
 
     Private Sub dgvExModMst_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
-        dgvExCombo_CellEnter(sender, e)
+        dgvExPhAlm_CellEnter(sender, e)
     End Sub
 
     Private Sub dgvExModMst_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
@@ -512,7 +497,7 @@ Partial Public Class FormChild
     End Sub
 
     Private Sub dgvExPDsp_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
-        dgvExCombo_CellEnter(sender, e)
+        dgvExPhAlm_CellEnter(sender, e)
     End Sub
 
     Private Sub dgvExPDsp_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
