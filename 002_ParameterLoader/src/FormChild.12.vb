@@ -97,28 +97,9 @@ Partial Public Class FormChild
     ''' The logic formulas Q001 to Q100, one read-only text per row. A click opens DlgQform.
     ''' </summary>
     Private Sub dgvExQfrm_Initialize()
+        ' No copy/paste on this grid: no context menu, and Edit > Copy stays off while it has the focus.
+        SetDgvCommon(dgvExQfrm, "dgvExQfrm", 60, PublicDefine.GeneralTbl(1), False)
         With dgvExQfrm
-            .Name = "dgvExQfrm"
-            .AllowUserToAddRows = False                     'ユーザによる行追加の禁止
-            .AllowUserToDeleteRows = False                  'ユーザによる行削除の禁止
-            .AllowUserToOrderColumns = False                'ユーザによる列移動の禁止
-            .AllowUserToResizeColumns = False               'ユーザによる列幅変更の禁止
-            .AllowUserToResizeRows = False                  'ユーザによる行高さ変更の禁止
-            .ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableWithoutHeaderText
-            .ColumnHeadersHeight = AutoScaleCalHeight(COL_HED_HI, staticASFactor)                             'ヘッダ高さ
-            .ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing            'ヘッダ高さ可変
-            .RowHeadersVisible = True                       'データグリッドビューの行ヘッダの表示
-            .RowHeadersWidth = AutoScaleCalWidth(60, staticASFactor)
-            .RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.DisableResizing
-            .RowHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter   '行ヘッダーのテキスト配置
-            .SelectionMode = DataGridViewSelectionMode.CellSelect                    'セル選択
-            .Size = New System.Drawing.Size(200, 300)
-            .MultiSelect = False                            'ユーザによる複数行選択禁止
-            .AutoGenerateColumns = False
-            .TopLeftHeaderCell.Value = PublicDefine.GeneralTbl(1)         'No.
-            .TopLeftHeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
-
-            .Dock = DockStyle.Fill
             GrpQfrm.Controls.Add(dgvExQfrm)
             ' DlgQform's titles: entry 3 names the whole expression.
             Dim sQfrmTitle() As String = Strings.Split(PublicModule.GetXmlMsg(gCulture, "ds", 26), ",")
@@ -454,13 +435,7 @@ Partial Public Class FormChild
         Catch ex As Exception
             MsgBoxEx(Me, ex.Message, MsgBoxStyle.Critical)
         End Try
-        gEditFlg = True
-
-        ' TextBoxカット＆ペースト用
-        If dgvText IsNot Nothing Then
-            dgvText = Nothing
-        End If
-        Me.Cursor = Cursors.Arrow
+        dgvExAll_CellEndEdit(sender, e)
     End Sub
 
     ''' <summary>
@@ -568,10 +543,7 @@ Partial Public Class FormChild
         Catch ex As Exception
             MsgBoxEx(Me, ex.Message, MsgBoxStyle.Critical)
         End Try
-        gEditFlg = True
-        If dgvText IsNot Nothing Then
-            dgvText = Nothing
-        End If
+        dgvExAll_CellEndEdit(sender, e)
     End Sub
 
     Private Sub dgvExConst_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)

@@ -100,9 +100,10 @@ Partial Public Class FormChild
     End Sub
 
     ''' <summary>
-    ''' 各グリッド共通のプロパティ設定（列・親・ハンドラは各初期化で設定）
+    ''' 各グリッド共通のプロパティ設定（列・親・ハンドラは各初期化で設定）。withMenu False: no copy/paste
+    ''' menu and no Edit menu handlers.
     ''' </summary>
-    Private Sub SetDgvCommon(ByVal dgv As ClsDgvEx, ByVal name As String, ByVal rowHeadWid As Integer, ByVal topLeft As String)
+    Private Sub SetDgvCommon(ByVal dgv As ClsDgvEx, ByVal name As String, ByVal rowHeadWid As Integer, ByVal topLeft As String, Optional ByVal withMenu As Boolean = True)
         With dgv
             .Name = name
             .AllowUserToAddRows = False                     'ユーザによる行追加の禁止
@@ -124,10 +125,12 @@ Partial Public Class FormChild
             .TopLeftHeaderCell.Value = topLeft
             .TopLeftHeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
             .Dock = DockStyle.Fill
-            .ContextMenuStrip = CMenuDgv
-            AddHandler .GotFocus, AddressOf Dgv_GotFocus
-            AddHandler .LostFocus, AddressOf Dgv_LostFocus
-            AddHandler .CellMouseDown, AddressOf Dgv_CellMouseDown
+            If withMenu Then
+                .ContextMenuStrip = CMenuDgv
+                AddHandler .GotFocus, AddressOf Dgv_GotFocus
+                AddHandler .LostFocus, AddressOf Dgv_LostFocus
+                AddHandler .CellMouseDown, AddressOf Dgv_CellMouseDown
+            End If
         End With
     End Sub
 
