@@ -137,8 +137,8 @@ Module XmlModule
     ''' </summary>
     Public Sub AddFileSecurity(ByVal fname As String, ByVal account As String, ByVal rights As System.Security.AccessControl.FileSystemRights, ByVal controlType As System.Security.AccessControl.AccessControlType)
 
-        ' Windows の ACL が無い環境 (Mono/Linux) では何もしない
-        If Environment.OSVersion.Platform = PlatformID.Unix Then Exit Sub
+        ' Windows 以外 (Mono/Linux など) には ACL が無いので何もしない
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Exit Sub
         ' ファイルのAccessControlオブジェクトを取得する
         Dim fs As System.Security.AccessControl.FileSecurity = _
             System.IO.File.GetAccessControl(fname)
