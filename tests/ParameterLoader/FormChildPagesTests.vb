@@ -1,50 +1,13 @@
-Imports System.IO
 Imports System.Reflection
 Imports System.Text
 Imports ParameterLoader
-
-''' <summary>
-''' FormMain looks for XmlSetting.xml and XmlfMsg.xml beside the running exe (here the test runner)
-''' and keeps per-user copies; both places get the repository's 002 files.
-''' </summary>
-Friend Module ParameterLoaderStart
-    Friend Function Start() As ParameterLoader.FormMain
-        Dim src As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../002_ParameterLoader/src"))
-        Dim user As String = GetAppDataPath("Recorder", "ParameterLoader")
-        For Each f As String In {"XmlSetting.xml", "XmlfMsg.xml"}
-            File.Copy(Path.Combine(src, f), Path.Combine(Application.StartupPath, f), True)
-            File.Copy(Path.Combine(src, f), Path.Combine(user, f), True)
-        Next
-        gSetupPath = ""
-        Dim frm As New ParameterLoader.FormMain
-        frm.Show()
-        Application.DoEvents()
-        Return frm
-    End Function
-End Module
 
 ''' <summary>
 ''' The FormChild pages outside the channel grids: a setup file shown on every page and saved back
 ''' unchanged, and the rules that decide which cells and controls can be edited.
 ''' </summary>
 Public Class FormChildPagesTests
-    Implements IDisposable
-
-    Private ReadOnly frm As ParameterLoader.FormMain
-    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "fcpages_" & Guid.NewGuid.ToString("N"))
-    Private ReadOnly enc As Encoding = Encoding.GetEncoding(932)
-
-    Public Sub New()
-        frm = ParameterLoaderStart.Start()
-        Directory.CreateDirectory(dir)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        gEditFlg = False
-        frm.Close()
-        frm.Dispose()
-        Directory.Delete(dir, True)
-    End Sub
+    Inherits LoaderWindow
 
     ' Values on every non-channel page (none of them the default).
     Private Shared ReadOnly Changes As String() = {
@@ -74,27 +37,6 @@ Public Class FormChildPagesTests
         "SYSTLCDT00,10", "SYSTLCDA00,3", "SYSTLCDS00,1", "SYSTLCDR00,1", "SYSTFUNC00,5", "SYSTTYPE00,1",
         "SYSTJMNU01,2", "SYSTJMNU02,15", "SYSTMODE00,1"}
 
-    Private Function Save(ByVal name As String) As String
-        gSetupPath = Path.Combine(dir, name)
-        frm.MenuFileSave.PerformClick()
-        Return gSetupPath
-    End Function
-
-    Private Function ReadDps(ByVal fname As String) As Dictionary(Of String, String)
-        Dim d As New Dictionary(Of String, String)
-        For Each line As String In File.ReadAllLines(fname, enc)
-            If Not line.StartsWith("ETCRCDAT") Then d.Add(line.Substring(0, 10), line.Substring(11))
-        Next
-        Return d
-    End Function
-
-    Private Function WriteDps(ByVal name As String, ByVal d As Dictionary(Of String, String)) As String
-        Dim fname As String = Path.Combine(dir, name)
-        File.WriteAllText(fname, String.Join(vbCrLf, d.Select(Function(kv) kv.Key & "," & kv.Value)) & vbCrLf, enc)
-        File.AppendAllText(fname, "ETCRCDAT00," & GetCrcValue(fname).ToString("X4"), enc)
-        Return fname
-    End Function
-
     ' A grid event handler of FormChild (the grids raise them only on screen input).
     Private Shared Function Handler(ByVal name As String) As MethodInfo
         Return GetType(ParameterLoader.FormChild).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance)
@@ -103,13 +45,8 @@ Public Class FormChildPagesTests
     ' Open: every page shows the file's values; Save: the file written equals the one opened.
     <Fact>
     Public Sub PagesShowAFileAndSaveItBackUnchanged()
-        Dim keys As Dictionary(Of String, String) = ReadDps(Save("base.dps"))
-        For Each c As String In Changes
-            Dim k As String = c.Substring(0, 10)
-            Assert.True(keys.ContainsKey(k), k)
-            keys(k) = c.Substring(11)
-        Next
-        Dim src As String = WriteDps("pages.dps", keys)
+        Dim src As String = ProgramFile(frm, "pages.dps", Changes)
+        Dim keys As Dictionary(Of String, String) = ReadDps(src)
 
         gEditFlg = False
         frm.OpenFileCmdLine(src)
@@ -138,7 +75,7 @@ Public Class FormChildPagesTests
         ' what is saved comes from the screen, not from the tables the file was read into
         gParamTbl.Initialize()
         gSystemTbl.Initialize()
-        Dim saved As Dictionary(Of String, String) = ReadDps(Save("pages.dps"))
+        Dim saved As Dictionary(Of String, String) = ReadDps(SaveFile(frm, "pages.dps"))
         For Each kv In keys
             Assert.True(saved.ContainsKey(kv.Key), kv.Key)
             Assert.True(kv.Value = saved(kv.Key), kv.Key & ": " & kv.Value & " <> " & saved(kv.Key))

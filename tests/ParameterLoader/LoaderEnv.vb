@@ -3,8 +3,8 @@ Imports System.Text
 Imports ParameterLoader
 
 ''' <summary>
-''' Starts 002's FormMain the way the program does, with a fresh per-user folder, and answers its
-''' modal dialogs from a timer.
+''' Starts 002's FormMain the way the program does, with a fresh per-user folder, answers its
+''' modal dialogs from a timer, and reads and writes setup files (.dps) in that folder.
 ''' </summary>
 Friend Module LoaderEnv
 
@@ -48,7 +48,11 @@ Friend Module LoaderEnv
         Msgs.Dispose()
     End Sub
 
-    ''' <summary>Runs act on the next shown dialog of type T (once), or the next one pick accepts.</summary>
+    ''' <summary>
+    ''' Runs act on the next shown dialog of type T (once), or the next one pick accepts. Each answer
+    ''' has its own timer: Mono does not tick a timer again while its Tick handler runs, and an
+    ''' answer may open a nested dialog.
+    ''' </summary>
     Friend Sub AnswerDialog(Of T As Form)(ByVal act As Action(Of T), Optional ByVal pick As Func(Of Form, Boolean) = Nothing)
         Dim tmr As New Timer With {.Interval = 50}
         AddHandler tmr.Tick,
@@ -76,26 +80,22 @@ Friend Module LoaderEnv
             Function(f) f.GetType().Name = "DialogForm")
     End Sub
 
-    ''' <summary>
-    ''' CRC-16/MODBUS of the bytes, as the recorder checks it (reflected 0xA001, start 0xFFFF).
-    ''' </summary>
-    Friend Function Crc16(ByVal b As Byte()) As Integer
-        Dim c As Integer = &HFFFF
-        For Each x As Byte In b
-            c = c Xor x
-            For i As Integer = 1 To 8
-                c = If((c And 1) <> 0, (c >> 1) Xor &HA001, c >> 1)
-            Next
-        Next
-        Return c
+    ''' <summary>Saves what the pages show (File > Save) as this file in WorkDir; its path.</summary>
+    Friend Function SaveFile(ByVal frm As FormMain, ByVal name As String) As String
+        gSetupPath = Path.Combine(WorkDir, name)
+        frm.MenuFileSave.PerformClick()
+        Application.DoEvents()
+        Return Path.Combine(WorkDir, name)
     End Function
 
-    ''' <summary>Writes a setup file of these lines with its CRC line, in code page 932.</summary>
+    ''' <summary>
+    ''' Writes a setup file of these lines in WorkDir, in code page 932, with the CRC line the program
+    ''' writes (CrcModule.GetCrcValue of what comes before it).
+    ''' </summary>
     Friend Function WriteDps(ByVal name As String, ByVal ParamArray lines As String()) As String
-        Dim body As Byte() = Encoding.GetEncoding(932).GetBytes(String.Join(vbCrLf, lines) & vbCrLf)
-        Dim crc As Byte() = Encoding.ASCII.GetBytes(String.Format("ETCRCDAT00,{0:X4}", Crc16(body)))
         Dim p As String = Path.Combine(WorkDir, name)
-        File.WriteAllBytes(p, body.Concat(crc).ToArray())
+        File.WriteAllBytes(p, Encoding.GetEncoding(932).GetBytes(String.Join(vbCrLf, lines) & vbCrLf))
+        File.AppendAllText(p, String.Format("ETCRCDAT00,{0:X4}", GetCrcValue(p)))
         Return p
     End Function
 
@@ -103,28 +103,39 @@ Friend Module LoaderEnv
     ''' A file as the program writes it (Save of what is shown), with these lines changed or added.
     ''' </summary>
     Friend Function ProgramFile(ByVal frm As FormMain, ByVal name As String, ByVal ParamArray changes As String()) As String
-        gSetupPath = Path.Combine(WorkDir, name)
-        frm.MenuFileSave.PerformClick()
-        Dim d As Dictionary(Of String, String) = ReadDps(gSetupPath)
+        Dim d As Dictionary(Of String, String) = ReadDps(SaveFile(frm, name))
         For Each c As String In changes
             d(c.Substring(0, 10)) = c.Substring(11)
         Next
         Return WriteDps(name, d.Select(Function(kv) kv.Key & "," & kv.Value).ToArray())
     End Function
 
-    ''' <summary>The file's lines (code page 932), the CRC line checked and left out.</summary>
+    ''' <summary>
+    ''' The file's lines (code page 932), the CRC line (the last 15 bytes) checked with the program's
+    ''' GetCrcValue and left out.
+    ''' </summary>
     Friend Function ReadDps(ByVal p As String) As Dictionary(Of String, String)
         Dim all As Byte() = File.ReadAllBytes(p)
-        Dim body As Byte() = all.Take(all.Length - 15).ToArray()
-        Assert.Equal(String.Format("ETCRCDAT00,{0:X4}", Crc16(body)), Encoding.ASCII.GetString(all, all.Length - 15, 15))
+        Assert.Equal(String.Format("ETCRCDAT00,{0:X4}", GetCrcValue(p, 15)), Encoding.ASCII.GetString(all, all.Length - 15, 15))
         Dim d As New Dictionary(Of String, String)
-        For Each l As String In Encoding.GetEncoding(932).GetString(body).Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        For Each l As String In Encoding.GetEncoding(932).GetString(all, 0, all.Length - 15).Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
             d.Add(l.Substring(0, 10), l.Substring(11))
         Next
         Return d
     End Function
 
 End Module
+
+''' <summary>A test class whose tests each run on their own FormMain (StartMain before, CloseMain after).</summary>
+Public MustInherit Class LoaderWindow
+    Implements IDisposable
+
+    Protected ReadOnly frm As FormMain = StartMain()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseMain(frm)
+    End Sub
+End Class
 
 ''' <summary>Answers every DlgMsgBox shown while it lives and keeps their texts.</summary>
 Friend Class MsgWatch

@@ -25,7 +25,7 @@ Public Class ResourcesTests
 
     <Fact>
     Public Sub EveryDesignerControlHasItsResources()
-        Dim frm As ParameterLoader.FormMain = ParameterLoaderStart.Start()
+        Dim frm As FormMain = StartMain()
         Try
             For Each t As Type In Forms
                 Using f As Form = CType(Activator.CreateInstance(t), Form)
@@ -42,9 +42,7 @@ Public Class ResourcesTests
                 End Using
             Next
         Finally
-            gEditFlg = False
-            frm.Close()
-            frm.Dispose()
+            CloseMain(frm)
         End Try
     End Sub
 
@@ -52,7 +50,7 @@ Public Class ResourcesTests
     ' (DO00..DO15, 16 meaning none) and DlgQform writes an operator button's text for its code.
     <Fact>
     Public Sub ButtonTextsAreWhatTheCodeReads()
-        Dim frm As ParameterLoader.FormMain = ParameterLoaderStart.Start()
+        Dim frm As FormMain = StartMain()
         Try
             Using dlg As New DlgDoNo
                 dlg.dno = 16
@@ -69,9 +67,7 @@ Public Class ResourcesTests
                 Next
             End Using
         Finally
-            gEditFlg = False
-            frm.Close()
-            frm.Dispose()
+            CloseMain(frm)
         End Try
     End Sub
 
