@@ -199,4 +199,31 @@ Public Class LoaderJobsTest
         End Try
     End Sub
 
+    ' Language: after Language > Japanese has written ja-JP to the per-user settings, the restarted
+    ' program shows FormMain's menus and FormChild's pages from their ja resources.
+    <Fact>
+    Public Sub JapaneseAfterRestart()
+        Dim frm As FormMain = StartMain()
+        Dim ui As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentUICulture
+        Dim en As String() = {frm.MenuFile.Text, frmChild.TpMenu1.Text}
+        CloseMain(frm)
+        Dim doc As New XmlDocument
+        doc.Load(FXML_SETING)
+        doc.SelectSingleNode("/data/lang").InnerText = "ja-JP"
+        doc.Save(FXML_SETING)
+        frm = StartMain(False)
+        Try
+            Dim ja As New Globalization.CultureInfo("ja-JP")
+            Dim res As String() = {New ComponentModel.ComponentResourceManager(GetType(FormMain)).GetString("MenuFile.Text", ja),
+                                   New ComponentModel.ComponentResourceManager(GetType(FormChild)).GetString("TpMenu1.Text", ja)}
+            Assert.Equal(res, {frm.MenuFile.Text, frmChild.TpMenu1.Text})
+            Assert.NotEqual(en(0), res(0))
+            Assert.NotEqual(en(1), res(1))
+        Finally
+            CloseMain(frm)
+            Threading.Thread.CurrentThread.CurrentUICulture = ui
+            gCulture = ui.Name
+        End Try
+    End Sub
+
 End Class
