@@ -22,6 +22,7 @@ Partial Class DlgOption
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(DlgOption))
         Me.LblBg = New System.Windows.Forms.Label()
         Me.BtnBg = New System.Windows.Forms.Button()
         Me.LblGrid = New System.Windows.Forms.Label()
@@ -38,7 +39,7 @@ Partial Class DlgOption
         Me.LblBg.Name = "LblBg"
         Me.LblBg.Size = New System.Drawing.Size(120, 23)
         Me.LblBg.TabIndex = 0
-        Me.LblBg.Text = "Background color"
+        resources.ApplyResources(Me.LblBg, "LblBg")
         Me.LblBg.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'BtnBg
@@ -55,7 +56,7 @@ Partial Class DlgOption
         Me.LblGrid.Name = "LblGrid"
         Me.LblGrid.Size = New System.Drawing.Size(120, 23)
         Me.LblGrid.TabIndex = 2
-        Me.LblGrid.Text = "Grid color"
+        resources.ApplyResources(Me.LblGrid, "LblGrid")
         Me.LblGrid.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'BtnGrid
@@ -72,7 +73,7 @@ Partial Class DlgOption
         Me.LblFmt.Name = "LblFmt"
         Me.LblFmt.Size = New System.Drawing.Size(120, 23)
         Me.LblFmt.TabIndex = 4
-        Me.LblFmt.Text = "Date format"
+        resources.ApplyResources(Me.LblFmt, "LblFmt")
         Me.LblFmt.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'ComboFmt
@@ -89,7 +90,7 @@ Partial Class DlgOption
         Me.OK_Button.Name = "OK_Button"
         Me.OK_Button.Size = New System.Drawing.Size(75, 23)
         Me.OK_Button.TabIndex = 6
-        Me.OK_Button.Text = "OK"
+        resources.ApplyResources(Me.OK_Button, "OK_Button")
         '
         'Cancel_Button
         '
@@ -98,7 +99,7 @@ Partial Class DlgOption
         Me.Cancel_Button.Name = "Cancel_Button"
         Me.Cancel_Button.Size = New System.Drawing.Size(75, 23)
         Me.Cancel_Button.TabIndex = 7
-        Me.Cancel_Button.Text = "Cancel"
+        resources.ApplyResources(Me.Cancel_Button, "Cancel_Button")
         '
         'DlgOption
         '
@@ -122,7 +123,7 @@ Partial Class DlgOption
         Me.ShowIcon = False
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "Options"
+        resources.ApplyResources(Me, "$this")
         Me.ResumeLayout(False)
 
     End Sub

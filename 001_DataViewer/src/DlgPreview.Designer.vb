@@ -22,6 +22,7 @@ Partial Class DlgPreview
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(DlgPreview))
         Me.PnlTool = New System.Windows.Forms.Panel()
         Me.BtnPrint = New System.Windows.Forms.Button()
         Me.BtnOK = New System.Windows.Forms.Button()
@@ -76,7 +77,7 @@ Partial Class DlgPreview
         Me.BtnPrint.Name = "BtnPrint"
         Me.BtnPrint.Size = New System.Drawing.Size(90, 26)
         Me.BtnPrint.TabIndex = 0
-        Me.BtnPrint.Text = "Print"
+        resources.ApplyResources(Me.BtnPrint, "BtnPrint")
         Me.BtnPrint.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'BtnOK
@@ -85,7 +86,7 @@ Partial Class DlgPreview
         Me.BtnOK.Name = "BtnOK"
         Me.BtnOK.Size = New System.Drawing.Size(90, 26)
         Me.BtnOK.TabIndex = 1
-        Me.BtnOK.Text = "Update"
+        resources.ApplyResources(Me.BtnOK, "BtnOK")
         '
         'LblPage
         '
@@ -93,7 +94,7 @@ Partial Class DlgPreview
         Me.LblPage.Name = "LblPage"
         Me.LblPage.Size = New System.Drawing.Size(50, 26)
         Me.LblPage.TabIndex = 2
-        Me.LblPage.Text = "Page"
+        resources.ApplyResources(Me.LblPage, "LblPage")
         Me.LblPage.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'UpDwnPage
@@ -112,7 +113,7 @@ Partial Class DlgPreview
         Me.BtnClose.Name = "BtnClose"
         Me.BtnClose.Size = New System.Drawing.Size(90, 26)
         Me.BtnClose.TabIndex = 4
-        Me.BtnClose.Text = "Close"
+        resources.ApplyResources(Me.BtnClose, "BtnClose")
         '
         'BtnPageSet
         '
@@ -120,7 +121,7 @@ Partial Class DlgPreview
         Me.BtnPageSet.Name = "BtnPageSet"
         Me.BtnPageSet.Size = New System.Drawing.Size(100, 26)
         Me.BtnPageSet.TabIndex = 5
-        Me.BtnPageSet.Text = "Page setup"
+        resources.ApplyResources(Me.BtnPageSet, "BtnPageSet")
         '
         'PnlOpt
         '
@@ -154,13 +155,13 @@ Partial Class DlgPreview
         Me.LblTyp.Name = "LblTyp"
         Me.LblTyp.Size = New System.Drawing.Size(78, 21)
         Me.LblTyp.TabIndex = 0
-        Me.LblTyp.Text = "Type"
+        resources.ApplyResources(Me.LblTyp, "LblTyp")
         Me.LblTyp.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'ComboTyp
         '
         Me.ComboTyp.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboTyp.Items.AddRange(New Object() {"Graph", "Report"})
+        Me.ComboTyp.Items.AddRange(New Object() {resources.GetString("ComboTyp.Items"), resources.GetString("ComboTyp.Items1")})
         Me.ComboTyp.Location = New System.Drawing.Point(88, 8)
         Me.ComboTyp.Name = "ComboTyp"
         Me.ComboTyp.Size = New System.Drawing.Size(102, 21)
@@ -172,7 +173,7 @@ Partial Class DlgPreview
         Me.ChkPage.Name = "ChkPage"
         Me.ChkPage.Size = New System.Drawing.Size(182, 21)
         Me.ChkPage.TabIndex = 2
-        Me.ChkPage.Text = "Page numbers"
+        resources.ApplyResources(Me.ChkPage, "ChkPage")
         '
         'ChkGuide
         '
@@ -180,7 +181,7 @@ Partial Class DlgPreview
         Me.ChkGuide.Name = "ChkGuide"
         Me.ChkGuide.Size = New System.Drawing.Size(182, 21)
         Me.ChkGuide.TabIndex = 3
-        Me.ChkGuide.Text = "Tag guide"
+        resources.ApplyResources(Me.ChkGuide, "ChkGuide")
         '
         'LblTitle
         '
@@ -188,7 +189,7 @@ Partial Class DlgPreview
         Me.LblTitle.Name = "LblTitle"
         Me.LblTitle.Size = New System.Drawing.Size(182, 16)
         Me.LblTitle.TabIndex = 4
-        Me.LblTitle.Text = "Title"
+        resources.ApplyResources(Me.LblTitle, "LblTitle")
         '
         'TextTitle
         '
@@ -203,7 +204,7 @@ Partial Class DlgPreview
         Me.LblX.Name = "LblX"
         Me.LblX.Size = New System.Drawing.Size(182, 16)
         Me.LblX.TabIndex = 6
-        Me.LblX.Text = "X axis label"
+        resources.ApplyResources(Me.LblX, "LblX")
         '
         'TextX
         '
@@ -218,7 +219,7 @@ Partial Class DlgPreview
         Me.LblY.Name = "LblY"
         Me.LblY.Size = New System.Drawing.Size(182, 16)
         Me.LblY.TabIndex = 8
-        Me.LblY.Text = "Y axis label"
+        resources.ApplyResources(Me.LblY, "LblY")
         '
         'TextY
         '
@@ -233,7 +234,7 @@ Partial Class DlgPreview
         Me.LblFnt.Name = "LblFnt"
         Me.LblFnt.Size = New System.Drawing.Size(78, 21)
         Me.LblFnt.TabIndex = 10
-        Me.LblFnt.Text = "Font size"
+        resources.ApplyResources(Me.LblFnt, "LblFnt")
         Me.LblFnt.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'ComboFnt
@@ -251,12 +252,12 @@ Partial Class DlgPreview
         Me.ChkAlm.Name = "ChkAlm"
         Me.ChkAlm.Size = New System.Drawing.Size(78, 21)
         Me.ChkAlm.TabIndex = 12
-        Me.ChkAlm.Text = "Alarm"
+        resources.ApplyResources(Me.ChkAlm, "ChkAlm")
         '
         'ComboAlmPos
         '
         Me.ComboAlmPos.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboAlmPos.Items.AddRange(New Object() {"In graph", "Above graph"})
+        Me.ComboAlmPos.Items.AddRange(New Object() {resources.GetString("ComboAlmPos.Items"), resources.GetString("ComboAlmPos.Items1")})
         Me.ComboAlmPos.Location = New System.Drawing.Point(88, 256)
         Me.ComboAlmPos.Name = "ComboAlmPos"
         Me.ComboAlmPos.Size = New System.Drawing.Size(102, 21)
@@ -268,12 +269,12 @@ Partial Class DlgPreview
         Me.ChkMsg.Name = "ChkMsg"
         Me.ChkMsg.Size = New System.Drawing.Size(78, 21)
         Me.ChkMsg.TabIndex = 14
-        Me.ChkMsg.Text = "Message"
+        resources.ApplyResources(Me.ChkMsg, "ChkMsg")
         '
         'ComboMsgPos
         '
         Me.ComboMsgPos.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboMsgPos.Items.AddRange(New Object() {"In graph", "Above graph"})
+        Me.ComboMsgPos.Items.AddRange(New Object() {resources.GetString("ComboMsgPos.Items"), resources.GetString("ComboMsgPos.Items1")})
         Me.ComboMsgPos.Location = New System.Drawing.Point(88, 284)
         Me.ComboMsgPos.Name = "ComboMsgPos"
         Me.ComboMsgPos.Size = New System.Drawing.Size(102, 21)
@@ -285,12 +286,12 @@ Partial Class DlgPreview
         Me.ChkCmt.Name = "ChkCmt"
         Me.ChkCmt.Size = New System.Drawing.Size(78, 21)
         Me.ChkCmt.TabIndex = 16
-        Me.ChkCmt.Text = "Comment"
+        resources.ApplyResources(Me.ChkCmt, "ChkCmt")
         '
         'ComboCmtPos
         '
         Me.ComboCmtPos.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboCmtPos.Items.AddRange(New Object() {"In graph", "Above graph"})
+        Me.ComboCmtPos.Items.AddRange(New Object() {resources.GetString("ComboCmtPos.Items"), resources.GetString("ComboCmtPos.Items1")})
         Me.ComboCmtPos.Location = New System.Drawing.Point(88, 312)
         Me.ComboCmtPos.Name = "ComboCmtPos"
         Me.ComboCmtPos.Size = New System.Drawing.Size(102, 21)
@@ -318,7 +319,7 @@ Partial Class DlgPreview
         Me.ShowIcon = False
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "Print Preview"
+        resources.ApplyResources(Me, "$this")
         Me.PnlTool.ResumeLayout(False)
         Me.PnlOpt.ResumeLayout(False)
         Me.PnlOpt.PerformLayout()

@@ -22,6 +22,7 @@ Partial Class FormMain
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormMain))
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.MenuFile = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuFileOpen = New System.Windows.Forms.ToolStripMenuItem()
@@ -124,20 +125,20 @@ Partial Class FormMain
         '
         Me.MenuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuFileOpen, Me.MenuFileSave, Me.ToolStripSeparator1, Me.MenuFileCsv, Me.MenuFilePrint, Me.MenuFilePrev, Me.ToolStripSeparator2, Me.MenuFilePro, Me.MenuFileFtp, Me.ToolStripSeparator3, Me.MenuFileEnd})
         Me.MenuFile.Name = "MenuFile"
-        Me.MenuFile.Text = "File"
+        resources.ApplyResources(Me.MenuFile, "MenuFile")
         '
         'MenuFileOpen
         '
         Me.MenuFileOpen.Image = My.Resources.ResImage.IcoOpen
         Me.MenuFileOpen.Name = "MenuFileOpen"
         Me.MenuFileOpen.ShortcutKeyDisplayString = "Ctrl+O"
-        Me.MenuFileOpen.Text = "Open..."
+        resources.ApplyResources(Me.MenuFileOpen, "MenuFileOpen")
         '
         'MenuFileSave
         '
         Me.MenuFileSave.Name = "MenuFileSave"
         Me.MenuFileSave.ShortcutKeyDisplayString = "Ctrl+S"
-        Me.MenuFileSave.Text = "Save link file..."
+        resources.ApplyResources(Me.MenuFileSave, "MenuFileSave")
         '
         'ToolStripSeparator1
         '
@@ -146,20 +147,20 @@ Partial Class FormMain
         'MenuFileCsv
         '
         Me.MenuFileCsv.Name = "MenuFileCsv"
-        Me.MenuFileCsv.Text = "CSV output..."
+        resources.ApplyResources(Me.MenuFileCsv, "MenuFileCsv")
         '
         'MenuFilePrint
         '
         Me.MenuFilePrint.Image = My.Resources.ResImage.ImgPrint
         Me.MenuFilePrint.Name = "MenuFilePrint"
         Me.MenuFilePrint.ShortcutKeyDisplayString = "Ctrl+P"
-        Me.MenuFilePrint.Text = "Print..."
+        resources.ApplyResources(Me.MenuFilePrint, "MenuFilePrint")
         '
         'MenuFilePrev
         '
         Me.MenuFilePrev.Image = My.Resources.ResImage.ImgPrintZoom
         Me.MenuFilePrev.Name = "MenuFilePrev"
-        Me.MenuFilePrev.Text = "Print preview..."
+        resources.ApplyResources(Me.MenuFilePrev, "MenuFilePrev")
         '
         'ToolStripSeparator2
         '
@@ -169,13 +170,13 @@ Partial Class FormMain
         '
         Me.MenuFilePro.Name = "MenuFilePro"
         Me.MenuFilePro.ShortcutKeyDisplayString = "Ctrl+Q"
-        Me.MenuFilePro.Text = "Properties"
+        resources.ApplyResources(Me.MenuFilePro, "MenuFilePro")
         '
         'MenuFileFtp
         '
         Me.MenuFileFtp.Image = My.Resources.ResImage.IcoDL
         Me.MenuFileFtp.Name = "MenuFileFtp"
-        Me.MenuFileFtp.Text = "FTP download..."
+        resources.ApplyResources(Me.MenuFileFtp, "MenuFileFtp")
         '
         'ToolStripSeparator3
         '
@@ -185,13 +186,13 @@ Partial Class FormMain
         '
         Me.MenuFileEnd.Name = "MenuFileEnd"
         Me.MenuFileEnd.ShortcutKeyDisplayString = "Alt+F4"
-        Me.MenuFileEnd.Text = "Exit"
+        resources.ApplyResources(Me.MenuFileEnd, "MenuFileEnd")
         '
         'MenuDisp
         '
         Me.MenuDisp.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuDispTbar, Me.MenuDispInst, Me.MenuDispEvt, Me.ToolStripSeparator4, Me.MenuLay1, Me.MenuLay2, Me.MenuLay3, Me.MenuLay4, Me.MenuLay5, Me.ToolStripSeparator5, Me.MenuDispOpt})
         Me.MenuDisp.Name = "MenuDisp"
-        Me.MenuDisp.Text = "View"
+        resources.ApplyResources(Me.MenuDisp, "MenuDisp")
         '
         'MenuDispTbar
         '
@@ -199,19 +200,19 @@ Partial Class FormMain
         Me.MenuDispTbar.CheckState = System.Windows.Forms.CheckState.Checked
         Me.MenuDispTbar.Name = "MenuDispTbar"
         Me.MenuDispTbar.ShortcutKeyDisplayString = "Ctrl+Alt+T"
-        Me.MenuDispTbar.Text = "Toolbar"
+        resources.ApplyResources(Me.MenuDispTbar, "MenuDispTbar")
         '
         'MenuDispInst
         '
         Me.MenuDispInst.Name = "MenuDispInst"
         Me.MenuDispInst.ShortcutKeyDisplayString = "Ctrl+I"
-        Me.MenuDispInst.Text = "Instant value pane"
+        resources.ApplyResources(Me.MenuDispInst, "MenuDispInst")
         '
         'MenuDispEvt
         '
         Me.MenuDispEvt.Name = "MenuDispEvt"
         Me.MenuDispEvt.ShortcutKeyDisplayString = "Ctrl+E"
-        Me.MenuDispEvt.Text = "Event pane"
+        resources.ApplyResources(Me.MenuDispEvt, "MenuDispEvt")
         '
         'ToolStripSeparator4
         '
@@ -221,31 +222,31 @@ Partial Class FormMain
         '
         Me.MenuLay1.Image = My.Resources.ResImage.IcoLay1
         Me.MenuLay1.Name = "MenuLay1"
-        Me.MenuLay1.Text = "Layout 1"
+        resources.ApplyResources(Me.MenuLay1, "MenuLay1")
         '
         'MenuLay2
         '
         Me.MenuLay2.Image = My.Resources.ResImage.IcoLay2
         Me.MenuLay2.Name = "MenuLay2"
-        Me.MenuLay2.Text = "Layout 2"
+        resources.ApplyResources(Me.MenuLay2, "MenuLay2")
         '
         'MenuLay3
         '
         Me.MenuLay3.Image = My.Resources.ResImage.IcoLay3
         Me.MenuLay3.Name = "MenuLay3"
-        Me.MenuLay3.Text = "Layout 3"
+        resources.ApplyResources(Me.MenuLay3, "MenuLay3")
         '
         'MenuLay4
         '
         Me.MenuLay4.Image = My.Resources.ResImage.IcoLay4
         Me.MenuLay4.Name = "MenuLay4"
-        Me.MenuLay4.Text = "Layout 4"
+        resources.ApplyResources(Me.MenuLay4, "MenuLay4")
         '
         'MenuLay5
         '
         Me.MenuLay5.Image = My.Resources.ResImage.IcoLay5
         Me.MenuLay5.Name = "MenuLay5"
-        Me.MenuLay5.Text = "Layout 5"
+        resources.ApplyResources(Me.MenuLay5, "MenuLay5")
         '
         'ToolStripSeparator5
         '
@@ -255,47 +256,47 @@ Partial Class FormMain
         '
         Me.MenuDispOpt.Name = "MenuDispOpt"
         Me.MenuDispOpt.ShortcutKeyDisplayString = "Ctrl+Alt+O"
-        Me.MenuDispOpt.Text = "Options..."
+        resources.ApplyResources(Me.MenuDispOpt, "MenuDispOpt")
         '
         'MenuZoom
         '
         Me.MenuZoom.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TbarZoomDot, Me.TbarZoomAll, Me.TbarZoomSel, Me.TbarZoomMan, Me.MenuZoomDef, Me.ToolStripSeparator6, Me.TbarZoomY1, Me.TbarZoomY2, Me.TbarZoomY3, Me.TbarZoomY4, Me.TbarZoomY5})
         Me.MenuZoom.Name = "MenuZoom"
-        Me.MenuZoom.Text = "Zoom"
+        resources.ApplyResources(Me.MenuZoom, "MenuZoom")
         '
         'TbarZoomDot
         '
         Me.TbarZoomDot.Image = My.Resources.ResImage.ImgZoomDot
         Me.TbarZoomDot.Name = "TbarZoomDot"
         Me.TbarZoomDot.ShortcutKeyDisplayString = "Ctrl+D"
-        Me.TbarZoomDot.Text = "Dot"
+        resources.ApplyResources(Me.TbarZoomDot, "TbarZoomDot")
         '
         'TbarZoomAll
         '
         Me.TbarZoomAll.Image = My.Resources.ResImage.ImgZoomAll
         Me.TbarZoomAll.Name = "TbarZoomAll"
         Me.TbarZoomAll.ShortcutKeyDisplayString = "Ctrl+Z"
-        Me.TbarZoomAll.Text = "Fit all"
+        resources.ApplyResources(Me.TbarZoomAll, "TbarZoomAll")
         '
         'TbarZoomSel
         '
         Me.TbarZoomSel.Image = My.Resources.ResImage.ImgZoomSel
         Me.TbarZoomSel.Name = "TbarZoomSel"
         Me.TbarZoomSel.ShortcutKeyDisplayString = "Ctrl+T"
-        Me.TbarZoomSel.Text = "Select area"
+        resources.ApplyResources(Me.TbarZoomSel, "TbarZoomSel")
         '
         'TbarZoomMan
         '
         Me.TbarZoomMan.Image = My.Resources.ResImage.ImgZoomMan
         Me.TbarZoomMan.Name = "TbarZoomMan"
         Me.TbarZoomMan.ShortcutKeyDisplayString = "Ctrl+N"
-        Me.TbarZoomMan.Text = "Manual rate"
+        resources.ApplyResources(Me.TbarZoomMan, "TbarZoomMan")
         '
         'MenuZoomDef
         '
         Me.MenuZoomDef.Name = "MenuZoomDef"
         Me.MenuZoomDef.ShortcutKeyDisplayString = "Ctrl+R"
-        Me.MenuZoomDef.Text = "Default"
+        resources.ApplyResources(Me.MenuZoomDef, "MenuZoomDef")
         '
         'ToolStripSeparator6
         '
@@ -335,34 +336,34 @@ Partial Class FormMain
         '
         Me.MenuEvtCmt.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuEvtA, Me.MenuEvtE, Me.MenuEvtC, Me.MenuEvtHand, Me.ToolStripSeparator7, Me.MenuSchPrev, Me.MenuSchNext, Me.ToolStripSeparator8, Me.MenuCmtSet, Me.MenuCmtDel, Me.ToolStripSeparator9, Me.MenuUnitePrev, Me.MenuUniteNext})
         Me.MenuEvtCmt.Name = "MenuEvtCmt"
-        Me.MenuEvtCmt.Text = "Events"
+        resources.ApplyResources(Me.MenuEvtCmt, "MenuEvtCmt")
         '
         'MenuEvtA
         '
         Me.MenuEvtA.Image = My.Resources.ResImage.IcoAlm
         Me.MenuEvtA.Name = "MenuEvtA"
         Me.MenuEvtA.ShortcutKeyDisplayString = "Ctrl+A"
-        Me.MenuEvtA.Text = "Alarms"
+        resources.ApplyResources(Me.MenuEvtA, "MenuEvtA")
         '
         'MenuEvtE
         '
         Me.MenuEvtE.Image = My.Resources.ResImage.IcoMsg
         Me.MenuEvtE.Name = "MenuEvtE"
         Me.MenuEvtE.ShortcutKeyDisplayString = "Ctrl+M"
-        Me.MenuEvtE.Text = "Messages"
+        resources.ApplyResources(Me.MenuEvtE, "MenuEvtE")
         '
         'MenuEvtC
         '
         Me.MenuEvtC.Image = My.Resources.ResImage.IcoCmt
         Me.MenuEvtC.Name = "MenuEvtC"
         Me.MenuEvtC.ShortcutKeyDisplayString = "Ctrl+C"
-        Me.MenuEvtC.Text = "Comments"
+        resources.ApplyResources(Me.MenuEvtC, "MenuEvtC")
         '
         'MenuEvtHand
         '
         Me.MenuEvtHand.Image = My.Resources.ResImage.ImgHand
         Me.MenuEvtHand.Name = "MenuEvtHand"
-        Me.MenuEvtHand.Text = "Hand mode"
+        resources.ApplyResources(Me.MenuEvtHand, "MenuEvtHand")
         '
         'ToolStripSeparator7
         '
@@ -373,14 +374,14 @@ Partial Class FormMain
         Me.MenuSchPrev.Image = My.Resources.ResImage.ImgCmtPrev
         Me.MenuSchPrev.Name = "MenuSchPrev"
         Me.MenuSchPrev.ShortcutKeyDisplayString = "Ctrl+Left"
-        Me.MenuSchPrev.Text = "Search previous"
+        resources.ApplyResources(Me.MenuSchPrev, "MenuSchPrev")
         '
         'MenuSchNext
         '
         Me.MenuSchNext.Image = My.Resources.ResImage.ImgCmtNext
         Me.MenuSchNext.Name = "MenuSchNext"
         Me.MenuSchNext.ShortcutKeyDisplayString = "Ctrl+Right"
-        Me.MenuSchNext.Text = "Search next"
+        resources.ApplyResources(Me.MenuSchNext, "MenuSchNext")
         '
         'ToolStripSeparator8
         '
@@ -391,14 +392,14 @@ Partial Class FormMain
         Me.MenuCmtSet.Image = My.Resources.ResImage.IcoCmtSet
         Me.MenuCmtSet.Name = "MenuCmtSet"
         Me.MenuCmtSet.ShortcutKeyDisplayString = "Ctrl++"
-        Me.MenuCmtSet.Text = "Add comment"
+        resources.ApplyResources(Me.MenuCmtSet, "MenuCmtSet")
         '
         'MenuCmtDel
         '
         Me.MenuCmtDel.Image = My.Resources.ResImage.IcoCmtDel
         Me.MenuCmtDel.Name = "MenuCmtDel"
         Me.MenuCmtDel.ShortcutKeyDisplayString = "Ctrl+-"
-        Me.MenuCmtDel.Text = "Delete comment"
+        resources.ApplyResources(Me.MenuCmtDel, "MenuCmtDel")
         '
         'ToolStripSeparator9
         '
@@ -409,20 +410,20 @@ Partial Class FormMain
         Me.MenuUnitePrev.Image = My.Resources.ResImage.ImgUntPrev
         Me.MenuUnitePrev.Name = "MenuUnitePrev"
         Me.MenuUnitePrev.ShortcutKeyDisplayString = "Ctrl+Alt+P"
-        Me.MenuUnitePrev.Text = "Join previous file"
+        resources.ApplyResources(Me.MenuUnitePrev, "MenuUnitePrev")
         '
         'MenuUniteNext
         '
         Me.MenuUniteNext.Image = My.Resources.ResImage.ImgUntNext
         Me.MenuUniteNext.Name = "MenuUniteNext"
         Me.MenuUniteNext.ShortcutKeyDisplayString = "Ctrl+Alt+N"
-        Me.MenuUniteNext.Text = "Join next file"
+        resources.ApplyResources(Me.MenuUniteNext, "MenuUniteNext")
         '
         'MenuLang
         '
         Me.MenuLang.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuLangJa, Me.MenuLangEn, Me.MenuLangZh, Me.MenuLangKo})
         Me.MenuLang.Name = "MenuLang"
-        Me.MenuLang.Text = "Language"
+        resources.ApplyResources(Me.MenuLang, "MenuLang")
         '
         'MenuLangJa
         '
@@ -452,28 +453,28 @@ Partial Class FormMain
         '
         Me.MenuWin.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuWinCascade, Me.MenuWinTile})
         Me.MenuWin.Name = "MenuWin"
-        Me.MenuWin.Text = "Window"
+        resources.ApplyResources(Me.MenuWin, "MenuWin")
         '
         'MenuWinCascade
         '
         Me.MenuWinCascade.Name = "MenuWinCascade"
-        Me.MenuWinCascade.Text = "Cascade"
+        resources.ApplyResources(Me.MenuWinCascade, "MenuWinCascade")
         '
         'MenuWinTile
         '
         Me.MenuWinTile.Name = "MenuWinTile"
-        Me.MenuWinTile.Text = "Tile"
+        resources.ApplyResources(Me.MenuWinTile, "MenuWinTile")
         '
         'MenuHelp
         '
         Me.MenuHelp.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuHelpVer})
         Me.MenuHelp.Name = "MenuHelp"
-        Me.MenuHelp.Text = "Help"
+        resources.ApplyResources(Me.MenuHelp, "MenuHelp")
         '
         'MenuHelpVer
         '
         Me.MenuHelpVer.Name = "MenuHelpVer"
-        Me.MenuHelpVer.Text = "About..."
+        resources.ApplyResources(Me.MenuHelpVer, "MenuHelpVer")
         '
         'Tsbar1
         '
@@ -490,7 +491,7 @@ Partial Class FormMain
         Me.TsbOpen.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TsbOpen.Name = "TsbOpen"
         Me.TsbOpen.Size = New System.Drawing.Size(23, 22)
-        Me.TsbOpen.Text = "Open"
+        resources.ApplyResources(Me.TsbOpen, "TsbOpen")
         '
         'TsbPrint
         '
@@ -499,7 +500,7 @@ Partial Class FormMain
         Me.TsbPrint.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TsbPrint.Name = "TsbPrint"
         Me.TsbPrint.Size = New System.Drawing.Size(23, 22)
-        Me.TsbPrint.Text = "Print"
+        resources.ApplyResources(Me.TsbPrint, "TsbPrint")
         '
         'TsbPrev
         '
@@ -508,7 +509,7 @@ Partial Class FormMain
         Me.TsbPrev.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TsbPrev.Name = "TsbPrev"
         Me.TsbPrev.Size = New System.Drawing.Size(23, 22)
-        Me.TsbPrev.Text = "Print preview"
+        resources.ApplyResources(Me.TsbPrev, "TsbPrev")
         '
         'ToolStripSeparator10
         '
@@ -521,7 +522,7 @@ Partial Class FormMain
         Me.TsbZoomDot.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TsbZoomDot.Name = "TsbZoomDot"
         Me.TsbZoomDot.Size = New System.Drawing.Size(23, 22)
-        Me.TsbZoomDot.Text = "Dot"
+        resources.ApplyResources(Me.TsbZoomDot, "TsbZoomDot")
         '
         'TsbZoomAll
         '
@@ -530,7 +531,7 @@ Partial Class FormMain
         Me.TsbZoomAll.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TsbZoomAll.Name = "TsbZoomAll"
         Me.TsbZoomAll.Size = New System.Drawing.Size(23, 22)
-        Me.TsbZoomAll.Text = "Fit all"
+        resources.ApplyResources(Me.TsbZoomAll, "TsbZoomAll")
         '
         'TsbZoomSel
         '
@@ -539,7 +540,7 @@ Partial Class FormMain
         Me.TsbZoomSel.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TsbZoomSel.Name = "TsbZoomSel"
         Me.TsbZoomSel.Size = New System.Drawing.Size(23, 22)
-        Me.TsbZoomSel.Text = "Select area"
+        resources.ApplyResources(Me.TsbZoomSel, "TsbZoomSel")
         '
         'TsbZoomMan
         '
@@ -548,7 +549,7 @@ Partial Class FormMain
         Me.TsbZoomMan.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TsbZoomMan.Name = "TsbZoomMan"
         Me.TsbZoomMan.Size = New System.Drawing.Size(23, 22)
-        Me.TsbZoomMan.Text = "Manual rate"
+        resources.ApplyResources(Me.TsbZoomMan, "TsbZoomMan")
         '
         'TstZoom
         '
@@ -556,7 +557,7 @@ Partial Class FormMain
         Me.TstZoom.Size = New System.Drawing.Size(40, 25)
         Me.TstZoom.Text = "1.0"
         Me.TstZoom.TextBoxTextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.TstZoom.ToolTipText = "Manual rate"
+        resources.ApplyResources(Me.TstZoom, "TstZoom")
         '
         'TscZoomY
         '
@@ -564,7 +565,7 @@ Partial Class FormMain
         Me.TscZoomY.Items.AddRange(New Object() {"×1", "×0.75", "×0.5", "×0.25", "×0.1"})
         Me.TscZoomY.Name = "TscZoomY"
         Me.TscZoomY.Size = New System.Drawing.Size(70, 25)
-        Me.TscZoomY.ToolTipText = "Y zoom"
+        resources.ApplyResources(Me.TscZoomY, "TscZoomY")
         '
         'ToolStripSeparator11
         '
@@ -577,7 +578,7 @@ Partial Class FormMain
         Me.TsbDispAlm.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TsbDispAlm.Name = "TsbDispAlm"
         Me.TsbDispAlm.Size = New System.Drawing.Size(23, 22)
-        Me.TsbDispAlm.Text = "Alarms"
+        resources.ApplyResources(Me.TsbDispAlm, "TsbDispAlm")
         '
         'TsbDispEvt
         '
@@ -586,7 +587,7 @@ Partial Class FormMain
         Me.TsbDispEvt.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TsbDispEvt.Name = "TsbDispEvt"
         Me.TsbDispEvt.Size = New System.Drawing.Size(23, 22)
-        Me.TsbDispEvt.Text = "Messages"
+        resources.ApplyResources(Me.TsbDispEvt, "TsbDispEvt")
         '
         'TsbDispCmt
         '
@@ -595,7 +596,7 @@ Partial Class FormMain
         Me.TsbDispCmt.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TsbDispCmt.Name = "TsbDispCmt"
         Me.TsbDispCmt.Size = New System.Drawing.Size(23, 22)
-        Me.TsbDispCmt.Text = "Comments"
+        resources.ApplyResources(Me.TsbDispCmt, "TsbDispCmt")
         '
         'TsbDispHand
         '
@@ -604,7 +605,7 @@ Partial Class FormMain
         Me.TsbDispHand.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TsbDispHand.Name = "TsbDispHand"
         Me.TsbDispHand.Size = New System.Drawing.Size(23, 22)
-        Me.TsbDispHand.Text = "Hand mode"
+        resources.ApplyResources(Me.TsbDispHand, "TsbDispHand")
         '
         'ToolStripSeparator12
         '
@@ -617,7 +618,7 @@ Partial Class FormMain
         Me.TsbSchPrev.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TsbSchPrev.Name = "TsbSchPrev"
         Me.TsbSchPrev.Size = New System.Drawing.Size(23, 22)
-        Me.TsbSchPrev.Text = "Search previous"
+        resources.ApplyResources(Me.TsbSchPrev, "TsbSchPrev")
         '
         'TsbSchNext
         '
@@ -626,7 +627,7 @@ Partial Class FormMain
         Me.TsbSchNext.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TsbSchNext.Name = "TsbSchNext"
         Me.TsbSchNext.Size = New System.Drawing.Size(23, 22)
-        Me.TsbSchNext.Text = "Search next"
+        resources.ApplyResources(Me.TsbSchNext, "TsbSchNext")
         '
         'TsbCmtSet
         '
@@ -635,7 +636,7 @@ Partial Class FormMain
         Me.TsbCmtSet.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TsbCmtSet.Name = "TsbCmtSet"
         Me.TsbCmtSet.Size = New System.Drawing.Size(23, 22)
-        Me.TsbCmtSet.Text = "Add comment"
+        resources.ApplyResources(Me.TsbCmtSet, "TsbCmtSet")
         '
         'TsbCmtDel
         '
@@ -644,7 +645,7 @@ Partial Class FormMain
         Me.TsbCmtDel.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TsbCmtDel.Name = "TsbCmtDel"
         Me.TsbCmtDel.Size = New System.Drawing.Size(23, 22)
-        Me.TsbCmtDel.Text = "Delete comment"
+        resources.ApplyResources(Me.TsbCmtDel, "TsbCmtDel")
         '
         'ToolStripSeparator13
         '
@@ -657,7 +658,7 @@ Partial Class FormMain
         Me.TsbUnitePrev.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TsbUnitePrev.Name = "TsbUnitePrev"
         Me.TsbUnitePrev.Size = New System.Drawing.Size(23, 22)
-        Me.TsbUnitePrev.Text = "Join previous file"
+        resources.ApplyResources(Me.TsbUnitePrev, "TsbUnitePrev")
         '
         'TsbUniteNext
         '
@@ -666,7 +667,7 @@ Partial Class FormMain
         Me.TsbUniteNext.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TsbUniteNext.Name = "TsbUniteNext"
         Me.TsbUniteNext.Size = New System.Drawing.Size(23, 22)
-        Me.TsbUniteNext.Text = "Join next file"
+        resources.ApplyResources(Me.TsbUniteNext, "TsbUniteNext")
         '
         'FormMain
         '

@@ -370,6 +370,9 @@ Public Class RecordJobs
             Dim frm As FormRecord = OpenRec("REC0001.dmt")
             Assert.Equal("CH1" & vbCrLf & "[degC]" & vbCrLf & "最大", frm.DgvInst.Columns(1).HeaderText)
             Assert.Equal("警報", frm.DgvAll(1, 0).Value)
+            Using m As New FormMain     'as at the next start
+                Assert.Equal("ファイル", m.MenuFile.Text)
+            End Using
         Finally
             fm.MenuLangEn.PerformClick()
         End Try
