@@ -55,9 +55,9 @@ Public Class DlgInputCmt
 
 		'全体の文字数 SELECT_INPUT_MAX_LENGTH
 		If (LenB(TextCmt.Text) + MojiSu) > 52 Then
-			' Past the limit of 52, only Backspace and "." still get through; every other key is
+			' Past the limit of 52, only Backspace still gets through; every other key is
 			' dropped.
-			If e.KeyChar <> ControlChars.Back And e.KeyChar <> "."c Then
+			If e.KeyChar <> ControlChars.Back Then
 				e.Handled = True
 				Exit Sub
 			End If
