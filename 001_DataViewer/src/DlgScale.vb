@@ -106,7 +106,7 @@ Public Class DlgScale
         ' Check Range
         For i = 0 To PnlCh.Length - 1
             If (PnlCh(i).Enabled = True) Then
-                If (Val(TextLo(i).Text) >= Val(TextHi(i).Text)) Then
+                If (RangeTextVal(TextLo(i).Text) >= RangeTextVal(TextHi(i).Text)) Then
                     tmsg = XmlModule.GetXmlMsg(PublicDefine.gCulture, "msg", 16)
                     Call MsgBoxEx(Me, tmsg, MsgBoxStyle.Exclamation, "")
                     Return
@@ -138,6 +138,14 @@ END_CLICK:
         Exit Sub
         '
     End Sub
+    '
+    Private Function RangeTextVal(ByVal s As String) As Double
+        ' Reads the number with the current culture's decimal separator.
+        If IsNumeric(s) Then
+            Return CDbl(s)
+        End If
+        Return Val(s)
+    End Function
     '
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
         ' Closing here writes nothing back to wkLink.
