@@ -300,7 +300,7 @@ Module FileFmtDef
         <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValArray, SizeConst:=48), VBFixedArray(47)> Dim dat() As stMngTrdFmt
 
         Public Sub New(ByVal n As Integer)
-            hed = New stHead
+            hed = New stHead(0)
             subhed = New stSubHedMng(0)
             ' stMngTrdFmt has no arrays, so the elements ReDim creates are already complete for
             ' marshalling.
