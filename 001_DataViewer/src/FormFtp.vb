@@ -456,10 +456,10 @@ Public Class FormFtp
                 ' The line is split on spaces into at most 9 fields, so sp(8) keeps the rest of
                 ' the line, spaces included, as the name. For "drwxr-xr-x 2 u g 4096 Mon dd hh:mm
                 ' docs", sp(0) is the mode, sp(4) the size, sp(5..7) the date and sp(8) "docs". A
-                ' line with fewer fields throws, and the catch below ends the loop, keeping the
-                ' rows already added.
+                ' line with fewer fields, such as a summary line, is skipped.
                 Dim sp() As String = _
                 s.Split(str, 9, StringSplitOptions.RemoveEmptyEntries)
+                If sp.Length < 9 Then Continue For
 
                 Dim newRow As New DataGridViewRow
                 With newRow
@@ -654,6 +654,10 @@ Public Class FormFtp
 
                 'ファイルダウンロードエラーコード出力
                 Dim response As FtpWebResponse = CType(wex.Response, FtpWebResponse)
+                If response Is Nothing Then
+                    MsgBoxEx(Me, wex.Message, MsgBoxStyle.Critical, "")
+                    Return 1
+                End If
 
                 'ダウンロードエラーコード時の処理分岐
                 DownloadFileFTP = ErrMsgFTP(response)
@@ -662,21 +666,28 @@ Public Class FormFtp
 
             'ファイルをダウンロードするためのStreamを取得
             Dim ftpStream As Stream = resFTP.GetResponseStream()
-            ' FileMode.Create overwrites a local file with the same name.
-            Dim outputStream As FileStream = _
-                New FileStream(localPath, FileMode.Create, FileAccess.Write)
-            '受信データ最大バイト設定
-            Dim buffer As Byte() = New Byte(1023) {}
-            Do
-                '受信データ取得 0はストリームの終わり
-                Dim readBytes As Integer = ftpStream.Read(buffer, 0, buffer.Length)
-                If readBytes = 0 Then
-                    Exit Do
-                End If
-                outputStream.Write(buffer, 0, readBytes)
-            Loop
-            outputStream.Close()
-            ftpStream.Close()
+            Dim outputStream As FileStream = Nothing
+            Try
+                ' FileMode.Create overwrites a local file with the same name.
+                outputStream = _
+                    New FileStream(localPath, FileMode.Create, FileAccess.Write)
+                '受信データ最大バイト設定
+                Dim buffer As Byte() = New Byte(1023) {}
+                Do
+                    '受信データ取得 0はストリームの終わり
+                    Dim readBytes As Integer = ftpStream.Read(buffer, 0, buffer.Length)
+                    If readBytes = 0 Then
+                        Exit Do
+                    End If
+                    outputStream.Write(buffer, 0, readBytes)
+                Loop
+            Catch
+                resFTP.Close()
+                Throw
+            Finally
+                If outputStream IsNot Nothing Then outputStream.Close()
+                ftpStream.Close()
+            End Try
 
             'ファイルダウンロードエラーコード出力
             DownloadFileFTP = ErrMsgFTP(resFTP)
