@@ -36,7 +36,12 @@ Partial Public Class FormRecord
         Dim spos As Single
         Dim tick As Integer
         '描画
-        If ScaleCnt = 0 Then Exit Sub
+        If ScaleCnt = 0 Then
+            pn.Dispose()
+            f.Dispose()
+            MySolidBrush.Dispose()
+            Exit Sub
+        End If
         ' Only entries with sts 1 take a column; ch in scaledat is 1-based.
         For i = 0 To 11             '最大１２チャンネル
             If scaledat(CurGrp, i).sts = 1 Then
@@ -51,11 +56,13 @@ Partial Public Class FormRecord
                 g.FillRectangle(MySolidBrush, XX + OFF_X, OFF_Y - YY, 60, YY)
                 g.DrawRectangle(pn, XX + OFF_X, OFF_Y - YY, 60, YY)
 
+                f.Dispose()
                 f = New Font("ＭＳ ゴシック", 9.75, FontStyle.Bold)
                 MySolidBrush.Color = fLink.ch(ch).textcl
                 g.DrawString("CH" & (ch + 1).ToString("00"), f, MySolidBrush, CSng(XX + 5 + OFF_X), CSng(OFF_Y - YY + 1))
 
                 pn.Color = fLink.ch(ch).cl
+                f.Dispose()
                 f = New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
                 '最大目盛り 縦軸
                 XX = (ScaleCnt - CHi) * CH_WID - 5 + OFF_X
@@ -198,6 +205,7 @@ Partial Public Class FormRecord
                 If ch1 <> 0 Then
                     MySolidBrush.Color = fLink.ch(ch1 - 1).cl
                     g.FillRectangle(MySolidBrush, XP, YP, 72, G_HI)
+                    f.Dispose()
                     f = New Font("ＭＳ ゴシック", 9.75, FontStyle.Bold)
                     MySolidBrush.Color = fLink.ch(ch1 - 1).textcl
                     g.DrawString(fLink.ch(ch1 - 1).tagno, f, MySolidBrush, XP + 2, YP + 4)
@@ -222,6 +230,7 @@ Partial Public Class FormRecord
                             End If
                             buf = buf & " [" & .unit & "]"
                         End With
+                        f.Dispose()
                         f = New Font("ＭＳ ゴシック", 9.75, FontStyle.Regular)
                       g.DrawString(buf, f, Brushes.Black, XP + 2, YP + 4)
                     End If
