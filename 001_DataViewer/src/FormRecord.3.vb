@@ -127,7 +127,7 @@ Partial Public Class FormRecord
             MsgBoxEx(Me, ex.Message, MsgBoxStyle.Critical, "")
         End Try
 
-        PnlScale.Width = AutoScaleCalHeight(CH_WID * ScaleCnt, staticASFactor)
+        PnlScale.Width = AutoScaleCalWidth(CH_WID * ScaleCnt, staticASFactor)
         Call ContainerResize()
     End Sub
 
@@ -388,7 +388,11 @@ Partial Public Class FormRecord
         Dim P As New Pen(Color.Black)
         Dim f As New Font("ＭＳ ゴシック", 9)
         ' With no scales the previous image is left in place.
-        If ScaleCnt = 0 Then Exit Sub
+        If ScaleCnt = 0 Then
+            f.Dispose()
+            P.Dispose()
+            Exit Sub
+        End If
         Dim pct As PictureBox = PicScale
         Dim gph As Graphics
         pct.SuspendLayout()

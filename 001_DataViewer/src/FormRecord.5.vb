@@ -450,9 +450,9 @@ Partial Public Class FormRecord
         End If
     End Sub
     Private Sub ContainerResize()
-        ' The cursor box is taller when the grid is narrower than 963 scaled units. All heights
-        ' are scaled by staticASFactor.
-        If DgvCur.Width < AutoScaleCalHeight(963, staticASFactor) Then
+        ' The cursor box is taller when the grid is narrower than 963 scaled units. The width
+        ' and all heights are scaled by staticASFactor.
+        If DgvCur.Width < AutoScaleCalWidth(963, staticASFactor) Then
             GrpCur.Height = AutoScaleCalHeight(101, staticASFactor)
         Else
             GrpCur.Height = AutoScaleCalHeight(84, staticASFactor)
