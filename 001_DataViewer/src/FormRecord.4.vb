@@ -189,6 +189,9 @@ Partial Public Class FormRecord
         If rngL >= rngH Then
             Dim msg As String = GetXmlMsg(gCulture, "msg", 12)
             MsgBoxEx(Me, msg, MsgBoxStyle.Exclamation, "")
+            fclTr.Dispose()
+            fcl.Dispose()
+            fnt.Dispose()
             Exit Sub
         End If
 
@@ -314,6 +317,8 @@ Partial Public Class FormRecord
         If rngL >= rngH Then
             Dim msg As String = GetXmlMsg(gCulture, "msg", 12)
             MsgBoxEx(Me, msg, MsgBoxStyle.Exclamation, "")
+            fcl.Dispose()
+            fnt.Dispose()
             Exit Sub
         End If
 
@@ -401,7 +406,10 @@ Partial Public Class FormRecord
         Dim gpen As New SolidBrush(COLOR_AZ)
 
         ' Alarm zones are not drawn for average recording.
-        If fLink.rectyp = enumReccomp.ReccompAvg Then Exit Sub
+        If fLink.rectyp = enumReccomp.ReccompAvg Then
+            gpen.Dispose()
+            Exit Sub
+        End If
         Try
             pH = Max(1, K2)
             ' A 2 px strip along the top marks each record with CmnAlm = 1. The loop stops at ed -
@@ -472,7 +480,7 @@ Partial Public Class FormRecord
                                 If Me.SBarY.Maximum = 0 Then
                                     GetRangeLo = .mLo
                                 Else
-                                    GetRangeLo = .mLo + CShort(.mHi - .mLo) * (1 - zoomY) / Me.SBarY.Maximum * (Me.SBarY.Maximum - Me.SBarY.Value)
+                                    GetRangeLo = CInt(.mLo + (CDec(.mHi) - .mLo) * (1 - zoomY) / Me.SBarY.Maximum * (Me.SBarY.Maximum - Me.SBarY.Value))
                                 End If
                             Else
                                 If Me.SBarY.Maximum = 0 Then
