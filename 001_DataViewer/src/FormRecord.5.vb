@@ -95,7 +95,7 @@ Partial Public Class FormRecord
         If flgTouch = True Then
             Try
                 ' Touch mode restores the arrow cursor loaded from the curArrow file.
-                PicGraph.Cursor = New System.Windows.Forms.Cursor(curArrow)
+                PicGraph.Cursor = GetArrowCursor()
             Catch ex As Exception
                 MsgBoxEx(Me, ex.Message, MsgBoxStyle.Critical, "")
             End Try
@@ -128,9 +128,16 @@ Partial Public Class FormRecord
             End If
         End If
     End Sub
+    Private arrowCursor As System.Windows.Forms.Cursor
+    Private Function GetArrowCursor() As System.Windows.Forms.Cursor
+        If arrowCursor Is Nothing Then
+            arrowCursor = New System.Windows.Forms.Cursor(curArrow)
+        End If
+        Return arrowCursor
+    End Function
     Public Sub ChangePicCursol()
         If flgTouch Then
-            PicGraph.Cursor = New System.Windows.Forms.Cursor(curArrow)
+            PicGraph.Cursor = GetArrowCursor()
         Else
             PicGraph.Cursor = Cursors.Default
         End If
