@@ -548,12 +548,15 @@ Partial Public Class FormRecord
         'Convert Byte to Struct
         buf = Marshal.AllocHGlobal(Marshal.SizeOf(GetType(FileFmtDef.stTrdRec)))
 
-        Dim fs As New System.IO.FileStream(fpath, IO.FileMode.Open, IO.FileAccess.Read)
-
-        'FileOffset
-        fs.Seek(futoffs, System.IO.SeekOrigin.Begin)
+        Dim fs As System.IO.FileStream = Nothing
+        j = chkpos
 
         Try
+            fs = New System.IO.FileStream(fpath, IO.FileMode.Open, IO.FileAccess.Read)
+
+            'FileOffset
+            fs.Seek(futoffs, System.IO.SeekOrigin.Begin)
+
             Dim crec As Integer = RecCnt \ GRH_MRG
             crec = Math.Max(1, crec)
 
@@ -608,12 +611,17 @@ Partial Public Class FormRecord
 
         Catch ex As Exception
             MsgBoxEx(Me, ex.Message, MsgBoxStyle.Critical, "")
+            'Keep only the records that were read completely
+            ReDim Preserve fDispRec(j - 1)
+            RecCnt = j
+            Return -1
 
         Finally
-            fs.Close()
+            If fs IsNot Nothing Then
+                fs.Close()
+            End If
+            Marshal.FreeHGlobal(buf)
         End Try
-
-        Marshal.FreeHGlobal(buf)
 
         Return 0
     End Function
