@@ -576,13 +576,13 @@ Partial Public Class FormRecord
             End With
         Catch ex As Exception
             MsgBoxEx(Me, ex.Message, MsgBoxStyle.Exclamation, "")
+            Return
         Finally
             ' FileClose runs in Finally so the file number is released even after a write error.
             FileClose(fn)
         End Try
 
-        ' The title and folder are set after the Try block, so they take the new path even when a
-        ' write error was shown.
+        ' The title and folder are set after the Try block, and only when the file was written.
         FilePath = fpath
         Text = GeneralTbl(2) + " " + FilePath
         fDir = GetDir(FilePath)
@@ -629,20 +629,20 @@ Partial Public Class FormRecord
                 .PBar.Maximum = cnt
 
                 If fLink.rectyp = 1 Then
-                    ' The output names are built by replacing ".csv". For example, data.csv
+                    ' The output names are built by replacing the extension. For example, data.csv
                     ' becomes data_dmt.csv, and record type 1 selects the main-file suffixes.
-                    tfpath = fpath.Replace(".csv", "_dmt.csv")
+                    tfpath = Path.ChangeExtension(fpath, Nothing) & "_dmt.csv"
                 Else
-                    tfpath = fpath.Replace(".csv", "_dst.csv")
+                    tfpath = Path.ChangeExtension(fpath, Nothing) & "_dst.csv"
                 End If
                 ret = OutputTrendCSV(tfpath, hed, rng, sttim, edtim)
 
                 ' Each later export runs only if the previous one returned 0.
                 If ret = 0 Then
                     If fLink.rectyp = 1 Then
-                        tfpath = fpath.Replace(".csv", "_dme.csv")
+                        tfpath = Path.ChangeExtension(fpath, Nothing) & "_dme.csv"
                     Else
-                        tfpath = fpath.Replace(".csv", "_dse.csv")
+                        tfpath = Path.ChangeExtension(fpath, Nothing) & "_dse.csv"
                     End If
                     ret = OutputEventCSV(tfpath, sttim, edtim, rng)
                     ' After the event export the bar shows 90 percent of the range, and the
@@ -653,9 +653,9 @@ Partial Public Class FormRecord
 
                 If ret = 0 Then
                     If fLink.rectyp = 1 Then
-                        tfpath = fpath.Replace(".csv", "_dmc.csv")
+                        tfpath = Path.ChangeExtension(fpath, Nothing) & "_dmc.csv"
                     Else
-                        tfpath = fpath.Replace(".csv", "_dsc.csv")
+                        tfpath = Path.ChangeExtension(fpath, Nothing) & "_dsc.csv"
                     End If
                     ret = OutputCommentCSV(tfpath, sttim, edtim, rng)
                     .PBar.Value = .PBar.Maximum
