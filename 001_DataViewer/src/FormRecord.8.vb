@@ -496,7 +496,7 @@ Partial Public Class FormRecord
                             sb.Append(sprt)
                             sb.Append(Format(.chid, "00"))
                             sb.Append(sprt)
-                            sb.Append("""" & .dat & """")
+                            sb.Append("""" & Replace(.dat, """", """""") & """")
                             sb.AppendLine()
                         End If
                     End If
@@ -665,6 +665,9 @@ Partial Public Class FormRecord
             End If
         End If
 
+        If imgPrint IsNot Nothing Then
+            imgPrint.Dispose()
+        End If
         imgPrint = New Bitmap(e.MarginBounds.Width, e.MarginBounds.Height)
         e.Graphics.DrawImage(imgPrint, e.MarginBounds.Left, e.MarginBounds.Top)    '全体基準値をセット
 
@@ -672,10 +675,10 @@ Partial Public Class FormRecord
             Dim g As System.Drawing.Graphics = e.Graphics
             Try
                 If fLink.prt.typ = 0 Then                                    'ｸﾞﾗﾌ印刷の場合
-                    ' Each page advances by the saved span, e.g. 0 to 299 gives page 2 as 299 to
-                    ' 598, and the end is clipped to the last record RecCnt - 1.
-                    StIdx = (CurrentPage - 1) * (bakEdIdx - bakStIdx)
-                    EdIdx = System.Math.Min(CurrentPage * (bakEdIdx - bakStIdx), RecCnt - 1)
+                    ' Each page advances by the saved span, e.g. 0 to 299 gives page 2 as 300 to
+                    ' 599, and the end is clipped to the last record RecCnt - 1.
+                    StIdx = (CurrentPage - 1) * (bakEdIdx - bakStIdx + 1)
+                    EdIdx = System.Math.Min(StIdx + (bakEdIdx - bakStIdx), RecCnt - 1)
                 End If
 
                 ' Drawing is shifted to the margin origin and then reset, so the region fill below
@@ -695,6 +698,7 @@ Partial Public Class FormRecord
                 region.Xor(src)
 
                 g.FillRegion(Brushes.White, region)             '上ｷﾞﾘｷﾞﾘ行の問題対応
+                region.Dispose()
 
             Catch ex As Exception
                 MsgBoxEx(Me, ex.Message, MsgBoxStyle.Critical)
