@@ -99,10 +99,12 @@ Partial Public Class FormRecord
         g.DrawString(strWork, prtfont, Brushes.Black, 0, 22)
 
         '' Group Name
+        prtfont.Dispose()
         prtfont = New Font("ＭＳ ゴシック", 9, FontStyle.Underline)
         g.DrawString(RadioGrp(CurGrp).Text, prtfont, Brushes.Black, 0, 42)
 
         '' Common 時間軸描画()
+        prtfont.Dispose()
         prtfont = New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
         gy = imgPrint.Height - 92
         dx2 = imgPrint.Width - wx / 2 - CInt(g.MeasureString(fLink.prt.x, prtfont).Width)
