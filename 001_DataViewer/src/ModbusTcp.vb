@@ -168,7 +168,7 @@ Module ModbusTcp
                     MsgBoxEx(frm, msg, MsgBoxStyle.Exclamation, "")
                     Exit Do
                 End If
-                ms.Write(rcv, tot, len)
+                ms.Write(rcv, 0, len)
                 tot += len
                 ' Gives further segments of the reply time to arrive before DataAvailable is
                 ' checked again.
@@ -178,7 +178,12 @@ Module ModbusTcp
         Finally
             ms.Close()
         End Try
-        Return rcv
+        Dim dat() As Byte = ms.ToArray()
+        If dat.Length <= rcv.Length Then
+            Array.Copy(dat, rcv, dat.Length)
+            Return rcv
+        End If
+        Return dat
     End Function
 
     ' データをモドバス フォーマットに変換する　Req
