@@ -40,6 +40,7 @@ Module XmlModule
         Dim buf As String
         Dim xpath As String
         Dim buf_set As stSetup = New stSetup()
+        buf_set.Init()
         ' Load is outside the Try, so a missing or malformed settings file throws to the caller
         ' instead of falling back to defaults.
         xmlDoc.Load(FXML_SETING)
