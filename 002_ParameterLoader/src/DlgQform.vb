@@ -457,9 +457,9 @@ Public Class DlgQform
 
                             ' After the last row, selection wraps to the first row.
                             If row + 1 >= 100 Then
-                                dgv.Item(0, 0).Selected = True     'Initial cell = (0, 0), focus
+                                dgv.CurrentCell = dgv.Item(0, 0)     'Initial cell = (0, 0), focus
                             Else
-                                dgv.Item(0, row + 1).Selected = True     '次の行へ
+                                dgv.CurrentCell = dgv.Item(0, row + 1)     '次の行へ
                             End If
 
                             dgv_CurrentCellChanged(dgvExEdit, Nothing)
@@ -474,9 +474,9 @@ Public Class DlgQform
                     ElseIf dgv.CurrentCell.ColumnIndex = 2 Then '要素２
 
                         If row + 1 >= 100 Then
-                            dgv.Item(0, 0).Selected = True     'Initial cell = (0, 0), focus
+                            dgv.CurrentCell = dgv.Item(0, 0)     'Initial cell = (0, 0), focus
                         Else
-                            dgv.Item(0, row + 1).Selected = True
+                            dgv.CurrentCell = dgv.Item(0, row + 1)
                         End If
 
                         dgv_CurrentCellChanged(dgvExEdit, Nothing)
