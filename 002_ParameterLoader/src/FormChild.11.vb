@@ -377,9 +377,9 @@ Partial Public Class FormChild
         oldText = LenB(dgvText2.Text)
 
         ' Unlike dgvText_KeyPress, selected text is not subtracted, and once the limit would be
-        ' passed no key is exempt.
+        ' passed only Backspace is exempt.
         If oldText + newText > dgvText2.MaxLength Then
-            e.Handled = True
+            If e.KeyChar <> ControlChars.Back Then e.Handled = True
         Else
             ' Only uppercase letters, Char.IsNumber characters, Backspace and '.' pass; lowercase
             ' is refused.
