@@ -356,7 +356,7 @@ Partial Public Class FormChild
                 If dphp < .msr(i).sclL.dp Then
                     .msr(i).sclL.sp *= 10
                     .msr(i).sclH.sp *= 10
-                Else
+                ElseIf dphp > .msr(i).sclL.dp Then
                     .msr(i).sclL.sp /= 10
                     .msr(i).sclH.sp /= 10
                 End If
