@@ -516,13 +516,13 @@ Partial Public Class FormMain
 
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim result As Integer
-            ' The chosen path is stored before the file is read.
-            gSetupPath = OpenFileDialog1.FileName
+            ' The chosen path is stored only after the file is read.
             Try
-                result = OpenSetupFile(gSetupPath)
+                result = OpenSetupFile(OpenFileDialog1.FileName)
                 ' The screen is only refreshed when OpenSetupFile returns 0.
                 If result = 0 Then
                     ' オープン成功
+                    gSetupPath = OpenFileDialog1.FileName
                     frmChild.DispParamData()
                     DispTitle()
                 End If
@@ -555,12 +555,12 @@ Partial Public Class FormMain
         End If
 
         Dim result As Integer
-        gSetupPath = fname
         Try
-            result = OpenSetupFile(gSetupPath)
+            result = OpenSetupFile(fname)
             ' Same success rule as the menu open: only a 0 result refreshes the screen.
             If result = 0 Then
                 ' オープン成功
+                gSetupPath = fname
                 frmChild.DispParamData()
                 DispTitle()
             End If
