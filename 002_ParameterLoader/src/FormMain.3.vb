@@ -5,6 +5,8 @@ Imports System.Text
 Partial Public Class FormMain
     Inherits System.Windows.Forms.Form
 
+    Private mSetupSaved As Boolean = False
+
     Private Sub MenuFileName_Click(sender As Object, e As EventArgs) Handles MenuFileName.Click
 
         ' A -1 result stops the action before any dialog or write.
@@ -61,6 +63,7 @@ Partial Public Class FormMain
     Private Sub SaveSetupFile(ByVal spath As String)
 
         Dim stw As StreamWriter = Nothing
+        mSetupSaved = False
 
         Try
             frmChild.GetParamData()
@@ -96,6 +99,7 @@ Partial Public Class FormMain
 
             ' The edit flag is cleared only when the whole save succeeds.
             gEditFlg = False
+            mSetupSaved = True
 
         Catch ex As Exception
             MsgBoxEx(Me, ex.Message, MsgBoxStyle.Critical, "")
@@ -195,7 +199,7 @@ Partial Public Class FormMain
             SaveSetupFile(spath)
 
             ' The file is uploaded first, and command 112 then tells the device to apply it.
-            If UploadDspFile(Me, cno, spath) = 0 Then
+            If mSetupSaved AndAlso UploadDspFile(Me, cno, spath) = 0 Then
 
                 If SendParameterCmd(cno, 112) = 0 Then
 
@@ -350,9 +354,9 @@ Partial Public Class FormMain
 
         htParam.Clear()
 
-        Try
-            Dim stm As StreamReader
+        Dim stm As StreamReader = Nothing
 
+        Try
             If gCulture = "ko-KR" Then
                 stm = New StreamReader(spath, Encoding.GetEncoding(949))
             Else
@@ -387,6 +391,9 @@ Partial Public Class FormMain
             End If
 
         Catch ex As Exception
+            If stm IsNot Nothing Then
+                stm.Close()
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Critical)
             Return -1
         End Try
