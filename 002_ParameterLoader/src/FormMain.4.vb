@@ -163,7 +163,7 @@ Partial Public Class FormMain
 					Next
 					For i = 1 To 2
 						With .dsp(i - 1)
-							.dtag = GetCsvParam(0, CSVPRM_TYPE.TYPE_NUM, "PH", i, "TAGL")
+							.dtag = GetCsvParam(0, CSVPRM_TYPE.TYPE_CHAR, "PH", i, "TAGL")
 							.dcolor = GetCsvParamInt(0, 0, "PH", i, "COLR")
 						End With
 						With .msr(i - 1)
