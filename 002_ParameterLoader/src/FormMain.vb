@@ -272,7 +272,7 @@ Partial Public Class FormMain
         If gEditFlg = True Then
             mMsg = GetXmlMsg(gCulture, "msg", 4)
 
-            Dim btn As DialogResult = MsgBoxEx(Me, mMsg, MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "")
+            Dim btn As DialogResult = MsgBoxEx(Me, mMsg, MsgBoxStyle.OkCancel Or MsgBoxStyle.Question, "")
             ' Any answer other than OK, including closing the box, cancels the close.
             If btn <> System.Windows.Forms.DialogResult.OK Then
                 e.Cancel = True
