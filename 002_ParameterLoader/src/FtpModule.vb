@@ -124,6 +124,7 @@ Public Module FtpModule
             ' When the error status is one ChkFtpSts accepts, ftpRes stays Nothing and -1 is
             ' returned with ErrMsg unchanged.
             res = CType(wex.Response, FtpWebResponse)
+            If res Is Nothing Then Throw
             ret = ChkFtpSts(res)
             If ret = -1 Then
                 ErrMsg = res.StatusDescription
@@ -135,27 +136,34 @@ Public Module FtpModule
         End If
 
         'ダウンロードファイル取得
-        Dim downStream As Stream = ftpRes.GetResponseStream()
-        ' Opened only after the server has answered, so a failed request leaves an existing dst
-        ' intact; otherwise FileMode.Create truncates it.
-        Dim downFs As New FileStream(downFile, FileMode.Create, FileAccess.Write)
+        Dim downStream As Stream = Nothing
+        Dim downFs As FileStream = Nothing
+        Try
+            downStream = ftpRes.GetResponseStream()
+            ' Opened only after the server has answered, so a failed request leaves an existing dst
+            ' intact; otherwise FileMode.Create truncates it.
+            downFs = New FileStream(downFile, FileMode.Create, FileAccess.Write)
 
-        'FTPサーバーから受信
-        Dim buf(0 To 1023) As Byte
-        While True
-            Dim bytesRead As Integer =
-                downStream.Read(buf, 0, buf.Length)
-            If bytesRead = 0 Then Exit While
-            downFs.Write(buf, 0, bytesRead)
-        End While
+            'FTPサーバーから受信
+            Dim buf(0 To 1023) As Byte
+            While True
+                Dim bytesRead As Integer =
+                    downStream.Read(buf, 0, buf.Length)
+                If bytesRead = 0 Then Exit While
+                downFs.Write(buf, 0, bytesRead)
+            End While
 
-        downFs.Close()
-        downStream.Close()
+            downFs.Close()
+            downStream.Close()
 
-        ' The status is read after the body has been drained; a completed transfer normally
-        ' reports ClosingData (226).
-        ret = ChkFtpSts(ftpRes)
-        ftpRes.Close()
+            ' The status is read after the body has been drained; a completed transfer normally
+            ' reports ClosingData (226).
+            ret = ChkFtpSts(ftpRes)
+        Finally
+            If downFs IsNot Nothing Then downFs.Close()
+            If downStream IsNot Nothing Then downStream.Close()
+            ftpRes.Close()
+        End Try
 
         ftpReq = Nothing
         Return ret
@@ -261,18 +269,24 @@ Public Module FtpModule
 
         'サーバーに送信するファイルを読み込む
         Dim upStream As Stream = ftpReq.GetRequestStream()
-        Dim upFs As New FileStream(upfile, FileMode.Open, FileAccess.Read)
+        Dim upFs As FileStream = Nothing
+        Try
+            upFs = New FileStream(upfile, FileMode.Open, FileAccess.Read)
 
-        'サーバーに送信する
-        Dim buf(0 To 1023) As Byte
-        While True
-            Dim bytesRead As Integer =
-                upFs.Read(buf, 0, buf.Length)
-            If bytesRead = 0 Then Exit While
-            upStream.Write(buf, 0, bytesRead)
-        End While
-
-        upFs.Close()
+            'サーバーに送信する
+            Dim buf(0 To 1023) As Byte
+            While True
+                Dim bytesRead As Integer =
+                    upFs.Read(buf, 0, buf.Length)
+                If bytesRead = 0 Then Exit While
+                upStream.Write(buf, 0, bytesRead)
+            End While
+        Catch
+            ftpReq.Abort()
+            Throw
+        Finally
+            If upFs IsNot Nothing Then upFs.Close()
+        End Try
         ' Closing the request stream ends the data transfer; the response with the final status
         ' can only be read afterwards.
         upStream.Close()
@@ -286,6 +300,7 @@ Public Module FtpModule
             '--------------------------------------------------------------------------
             Dim res As FtpWebResponse
             res = CType(wex.Response, FtpWebResponse)
+            If res Is Nothing Then Throw
             ret = ChkFtpSts(res)
             If ret = -1 Then
                 ErrMsg = res.StatusDescription
@@ -409,6 +424,7 @@ Public Module FtpModule
             '--------------------------------------------------------------------------
             Dim res As FtpWebResponse
             res = CType(wex.Response, FtpWebResponse)
+            If res Is Nothing Then Throw
             ret = ChkFtpSts(res)
             If ret = -1 Then
                 ErrMsg = res.StatusDescription
