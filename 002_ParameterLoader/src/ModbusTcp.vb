@@ -207,7 +207,11 @@ Module ModbusTcp
                 ans = DirectCast(Marshal.PtrToStructure(aryPtr, GetType(stModbusAnsWord)), stModbusAnsWord)
                 Marshal.FreeHGlobal(aryPtr)
 
-                wd = ans.dat.word
+                If ans.dat.fcode = fcode Then
+                    wd = ans.dat.word
+                Else
+                    ret = RET_NG
+                End If
 
             Else
                 ret = RET_NG
@@ -328,6 +332,7 @@ Module ModbusTcp
         Dim tc As New TcpClient
 
         Try
+            tc.Close()
             tc = New TcpClient(ipadrs, port)        'データを送信するサーバとポート
             tc.SendTimeout = TCP_TIMEOUT
             tc.ReceiveTimeout = TCP_TIMEOUT
@@ -370,11 +375,10 @@ Module ModbusTcp
         Dim rxdata(Marshal.SizeOf(GetType(stModbusAns)) - 1) As Byte  '応答データbuffer
 
 
-        ' Exceptions such as a read timeout end reception silently and return the buffer as it
-        ' stands.
+        ' Exceptions such as a read timeout end reception silently and return Nothing.
         Try
             Do
-                readSize = ns.Read(rxdata, 0, rxdata.Length)
+                readSize = ns.Read(rxdata, total, rxdata.Length - total)
 
                 ' 0 bytes means the peer closed the connection; the user is told and the loop
                 ' stops.
@@ -391,6 +395,7 @@ Module ModbusTcp
             Loop While (ns.DataAvailable)
 
         Catch ex As Exception
+            total = 0
 
         Finally
             ms.Close()
@@ -398,6 +403,9 @@ Module ModbusTcp
         End Try
 
         '戻り値
+        If total = 0 Then
+            Return Nothing
+        End If
         Return rxdata
 
     End Function
