@@ -508,7 +508,7 @@ Module ParameterStructure
                 .cali.outlo.sp = 0
                 .cali.outlo.dp = 0
                 .cali.outhi.sp = 14
-                .cali.outlo.dp = 0
+                .cali.outhi.dp = 0
 
                 ' dsp, msr, alm and calc have exactly two entries each from stPhSetup(0), and
                 ' these fixed loops depend on that.
