@@ -55,9 +55,13 @@ Module PublicModule
         Try
             Dim account As String
             account = Environment.UserDomainName & "\" & Environment.UserName
-            ' The current user is given full control of the settings file before it is read. Any
-            ' failure here also skips the read, shows the message and returns "".
-            AddFileSecurity(FXML_SETING, account, FileSystemRights.FullControl, AccessControlType.Allow)
+            ' The current user is given full control of the settings file before it is read. A
+            ' user who may not change the permissions still reads the file as it is. Any other
+            ' failure here skips the read, shows the message and returns "".
+            Try
+                AddFileSecurity(FXML_SETING, account, FileSystemRights.FullControl, AccessControlType.Allow)
+            Catch uae As UnauthorizedAccessException
+            End Try
 
             xmlReader.XmlResolver = Nothing
             xmlReader.Load(FXML_SETING) '// XML 파일
