@@ -121,9 +121,12 @@ Module XmlModule
         Dim xmlDoc As XmlDocument = New XmlDocument()
         Try
             Dim myAccount As String = System.Environment.UserDomainName & "\" & System.Environment.UserName
-            ' Grants the current user full control of the settings file before reading it. A
-            ' failure to change access is reported the same way as a read error.
-            AddFileSecurity(FXML_SETING, myAccount, System.Security.AccessControl.FileSystemRights.FullControl, System.Security.AccessControl.AccessControlType.Allow)
+            ' Grants the current user full control of the settings file before reading it. A user
+            ' who may not change the access still reads the file as it is.
+            Try
+                AddFileSecurity(FXML_SETING, myAccount, System.Security.AccessControl.FileSystemRights.FullControl, System.Security.AccessControl.AccessControlType.Allow)
+            Catch uae As UnauthorizedAccessException
+            End Try
             xmlDoc.Load(FXML_SETING)
             Return xmlDoc.SelectSingleNode("/data/ver").InnerText
         Catch ex As Exception
