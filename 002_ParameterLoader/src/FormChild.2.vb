@@ -139,9 +139,11 @@ Partial Public Class FormChild
         actflg = 1                                                       'ｱｸﾃｨﾍﾞｲﾄﾍﾞﾝﾄ Enable状態
 
         ' The start-up setup file is opened only after the grids are built and shown. ParentForm
-        ' must be a FormMain, or CType throws.
+        ' must be a FormMain, or CType throws. The path is kept only when the file opens.
         If (PublicDefine.gSetupPath <> "") Then
-            CType(Me.ParentForm, FormMain).OpenFileCmdLine(PublicDefine.gSetupPath)
+            Dim fname As String = PublicDefine.gSetupPath
+            PublicDefine.gSetupPath = ""
+            CType(Me.ParentForm, FormMain).OpenFileCmdLine(fname)
         End If
     End Sub
 End Class
