@@ -332,6 +332,12 @@ Public Class RecordJobs
         Assert.Equal(3 + 100, lines.Length)
         Assert.StartsWith(At(100).Replace(" ", ","), lines(3))
         Assert.StartsWith(At(199).Replace(" ", ","), lines.Last())
+
+        ' A name with an upper-case extension still gives three separate files.
+        frm.ConvDataToCSV(Path.Combine(dir, "UPPER.CSV"), 1, 0, frm.GetStEdTime(0), frm.GetStEdTime(1))
+        For Each suffix As String In {"_dmt.csv", "_dme.csv", "_dmc.csv"}
+            Assert.True(File.Exists(Path.Combine(dir, "UPPER" & suffix)), suffix)
+        Next
     End Sub
 
     <Fact>

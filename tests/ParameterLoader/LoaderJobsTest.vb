@@ -97,6 +97,13 @@ Public Class LoaderJobsTest
             Assert.Equal({GetXmlMsg(gCulture, "msg", 10)}, Msgs.Texts)
             Assert.Equal("TAG01", gParamTbl.chinf(0).dsp.tagname)
             Assert.DoesNotContain(".dps", frm.Text)
+
+            ' With a file open, a refused one leaves the open file's path, so Save does not write over
+            ' the refused file.
+            Dim good As String = WriteDps("good.dps", "CH01TAGN00,GOOD")
+            frm.OpenFileCmdLine(good)
+            frm.OpenFileCmdLine(p)
+            Assert.Equal(good, gSetupPath)
         Finally
             CloseMain(frm)
         End Try
