@@ -1,5 +1,5 @@
 ''' <summary>
-''' 記録ファイル関連の定義。値は読込処理(FormRecord.5/6)と PublicDefine の定数に合わせる。
+''' 記録ファイル関連の定義。値は読込処理(FormRecord.Commands/ReadMain)と PublicDefine の定数に合わせる。
 ''' </summary>
 Module RecFmtDef
 

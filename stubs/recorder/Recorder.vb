@@ -1,5 +1,5 @@
 ' Stand-in for the recorder's Modbus TCP side: the device that 002_ParameterLoader reads its
-' parameter file from and writes it to (FormMain.3.vb SendParameterCmd, ModbusTcp.vb).
+' parameter file from and writes it to (FormMain.FileDevice.vb SendParameterCmd, ModbusTcp.vb).
 ' Its FTP side is Debian's python3-pyftpdlib serving the same folder (see stubs/start.sh).
 '
 '   mono Recorder.exe FTPFOLDER STARTFILE [PORT]      (PORT defaults to 502)
