@@ -68,24 +68,24 @@ Module PublicModule
 
     'オブジェクト一括操作用
     Public Function GetControlArrayByName(ByVal frm As Form, ByVal name As String) As Object
-        Dim rskList As New ArrayList
-        Dim rsk As Object
+        Dim ctlList As New ArrayList
+        Dim ctl As Object
         Dim i As Integer = 1
 
         ' Looks up name1, name2 and so on, and stops at the first number not found, so a gap hides
         ' every later control.
         While True
-            rsk = FindControlByFieldName(frm, name & i.ToString)
+            ctl = FindControlByFieldName(frm, name & i.ToString)
             i += 1
-            If rsk Is Nothing Then
+            If ctl Is Nothing Then
                 Exit While
             End If
-            rskList.Add(CType(rsk, Object))
+            ctlList.Add(ctl)
         End While
-        If rskList.Count = 0 Then Return Nothing
+        If ctlList.Count = 0 Then Return Nothing
         ' The array takes the type of the first element. Returns Nothing when name1 does not
         ' exist.
-        Return rskList.ToArray(rskList.Item(0).GetType)
+        Return ctlList.ToArray(ctlList.Item(0).GetType)
     End Function
 
     'オブジェクト一括操作用
@@ -306,15 +306,15 @@ Module PublicModule
     End Sub
 
     Public Function MsgBoxEx(ByVal frm As Form, ByVal msg As String, ByVal styl As MsgBoxStyle, Optional ByVal title As String = "") As DialogResult
-        Dim toothpaste As New DlgMsgBox
-        toothpaste.LblMsg.Text = msg
-        toothpaste.mbStyle = styl
+        Dim dlg As New DlgMsgBox
+        dlg.LblMsg.Text = msg
+        dlg.mbStyle = styl
         ' An empty title falls back to GeneralTbl(4).
         If title = "" Then title = PublicDefine.GeneralTbl(4)
-        toothpaste.ttl = title
-        Dim rval As DialogResult = toothpaste.ShowDialog(frm)
+        dlg.ttl = title
+        Dim rval As DialogResult = dlg.ShowDialog(frm)
         ' Disposed here because a form shown with ShowDialog is not disposed when it closes.
-        toothpaste.Dispose()
+        dlg.Dispose()
         Return rval
     End Function
 

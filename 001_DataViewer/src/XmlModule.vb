@@ -89,7 +89,7 @@ Module XmlModule
         Dim xmlDoc As XmlDocument = New XmlDocument()
         Dim rnode As XmlNode
         Dim xpath As String
-        Dim dummy As String
+        Dim msg As String
         Try
             ' Only the first two letters are used, e.g. "ja-JP" becomes "ja"; a shorter string
             ' throws and yields "".
@@ -108,13 +108,13 @@ Module XmlModule
             xmlDoc.Load(FXML_LANG)
             rnode = xmlDoc.SelectSingleNode(xpath)
             ' A "$" in the file marks a line break.
-            dummy = Replace(rnode.InnerText, "$", vbCr)
+            msg = Replace(rnode.InnerText, "$", vbCr)
         Catch ex As Exception
             ' Every failure, including an absent node, returns an empty string, so callers cannot
             ' tell a missing text from an empty one.
-            dummy = ""
+            msg = ""
         End Try
-        Return (dummy)
+        Return (msg)
     End Function
 
     Public Function GetVersionXML() As String
