@@ -291,9 +291,9 @@ Partial Public Class FormMain
     Private Sub GetRangeCode()
         Dim i, p As Integer
         Dim mDat() As String
-        Dim mPrjAry() As String
-        Dim mMrkAry() As String
-        Dim mErrAry() As String
+        Dim mRngLAry() As String
+        Dim mRngHAry() As String
+        Dim mUnitAry() As String
         Dim mDecPnt() As String
 
         Try
@@ -301,20 +301,20 @@ Partial Public Class FormMain
             ' Set code
             '------------------------------------------------
             mDat = Split(GetXmlMsg(gCulture, "rng", 1), ",")
-            mPrjAry = Split(GetXmlMsg(gCulture, "rng", 2), ",")
-            mMrkAry = Split(GetXmlMsg(gCulture, "rng", 3), ",")
-            mErrAry = Split(GetXmlMsg(gCulture, "rng", 4), ",")
+            mRngLAry = Split(GetXmlMsg(gCulture, "rng", 2), ",")
+            mRngHAry = Split(GetXmlMsg(gCulture, "rng", 3), ",")
+            mUnitAry = Split(GetXmlMsg(gCulture, "rng", 4), ",")
             mDecPnt = Split(GetXmlMsg(gCulture, "rng", 5), ",")
 
             ReDim InpTypTbl(mDat.Length - 1)
 
             For i = 0 To InpTypTbl.Length - 1
                 ' The fifth list gives each entry's decimal places. The same value is applied to
-                ' the project and mark values and is stored as text.
+                ' the range's low and high values and is stored as text.
                 p = CInt(mDecPnt(i))
-                mPrjAry(i) = ShiftDecPt(mPrjAry(i), p)
-                mMrkAry(i) = ShiftDecPt(mMrkAry(i), p)
-                InpTypTbl(i) = New stInpTypTbl(mDat(i), mPrjAry(i), mMrkAry(i), mErrAry(i), CStr(p), i)
+                mRngLAry(i) = ShiftDecPt(mRngLAry(i), p)
+                mRngHAry(i) = ShiftDecPt(mRngHAry(i), p)
+                InpTypTbl(i) = New stInpTypTbl(mDat(i), mRngLAry(i), mRngHAry(i), mUnitAry(i), CStr(p), i)
             Next
 
         Catch exc As Exception
