@@ -160,7 +160,7 @@ Partial Public Class FormMain
         If frm Is Nothing Then Exit Sub
         Dim dcsv As New DlgCsv
         If dcsv.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-            ' 出力名の ".csv" を _dmt.csv 等に置き換えるので拡張子は .csv にする。
+            ' 出力名は拡張子を _dmt.csv 等に置き換えて作る。
             Using dlg As New SaveFileDialog
                 dlg.Filter = "CSV (*.csv)|*.csv"
                 dlg.InitialDirectory = Path.GetDirectoryName(frm.FilePath)

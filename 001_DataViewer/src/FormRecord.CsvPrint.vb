@@ -46,9 +46,7 @@ Partial Public Class FormRecord
         ' The code page follows the display culture: 949 for ko-KR, 65001 (UTF-8) for zh-CN, and
         ' 932 for every other culture.
         If gCulture = "ko-KR" Then
-            '▼ BugNo.---- Robust処理(エンコード変更)
             sw = New System.IO.StreamWriter(fpath, False, System.Text.Encoding.GetEncoding(949))
-            '▲ BugNo.----
         ElseIf gCulture = "zh-CN" Then
             sw = New System.IO.StreamWriter(fpath, False, System.Text.Encoding.GetEncoding(65001))
         Else
@@ -326,9 +324,7 @@ Partial Public Class FormRecord
 
         Dim sw As System.IO.StreamWriter
         If gCulture = "ko-KR" Then
-            '▼ BugNo.---- Robust処理(エンコード変更)
             sw = New System.IO.StreamWriter(fpath, False, System.Text.Encoding.GetEncoding(949))
-            '▲ BugNo.----
         ElseIf gCulture = "zh-CN" Then
             sw = New System.IO.StreamWriter(fpath, False, System.Text.Encoding.GetEncoding(65001))
         Else
@@ -447,9 +443,7 @@ Partial Public Class FormRecord
 
         Dim sw As System.IO.StreamWriter
         If gCulture = "ko-KR" Then
-            '▼ BugNo.---- Robust処理(エンコード変更)
             sw = New System.IO.StreamWriter(fpath, False, System.Text.Encoding.GetEncoding(949))
-            '▲ BugNo.----
         ElseIf gCulture = "zh-CN" Then
             sw = New System.IO.StreamWriter(fpath, False, System.Text.Encoding.GetEncoding(65001))
         Else
