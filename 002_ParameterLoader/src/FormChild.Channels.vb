@@ -76,8 +76,8 @@ Partial Public Class FormChild
             AddHandler .CellBeginEdit, AddressOf DgvCh_CellBeginEdit
             AddHandler .EditingControlShowing, AddressOf DgvCh_EditingControlShowing
             AddHandler .CellEndEdit, AddressOf DgvCh_CellEndEdit
-            AddHandler .CellEnter, AddressOf dgvExPhAlm_CellEnter
-            AddHandler .DataError, AddressOf dgvExPhAlm_DataError
+            AddHandler .CellEnter, AddressOf dgvExAll_CellEnter
+            AddHandler .DataError, AddressOf dgvExAll_DataError
             AddHandler .CellValidating, AddressOf DgvCh_CellValidating
             AddHandler .GotFocus, AddressOf Dgv_GotFocus
             AddHandler .LostFocus, AddressOf Dgv_LostFocus

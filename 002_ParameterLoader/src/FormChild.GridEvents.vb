@@ -52,7 +52,7 @@ Partial Public Class FormChild
 
     End Sub
 
-    Private Sub dgvExPhAlm_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+    Private Sub dgvExAll_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
         'ComboBoxセルでのF4キー操作用
         Dim dgv As ClsDgvEx = sender
 
@@ -68,7 +68,7 @@ Partial Public Class FormChild
     ''' <summary>
     ''' Handling this event keeps the grid from showing its default error dialog for bad cell data.
     ''' </summary>
-    Private Sub dgvExPhAlm_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
+    Private Sub dgvExAll_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
         e.Cancel = False
     End Sub
 

@@ -148,8 +148,8 @@ Partial Public Class FormChild
         With dgvExFtp
             AddHandler .EditingControlShowing, AddressOf dgvExFtp_EditingControlShowing
             AddHandler .CellEndEdit, AddressOf dgvExFtp_CellEndEdit
-            AddHandler .CellEnter, AddressOf dgvExPhAlm_CellEnter
-            AddHandler .DataError, AddressOf dgvExPhAlm_DataError
+            AddHandler .CellEnter, AddressOf dgvExAll_CellEnter
+            AddHandler .DataError, AddressOf dgvExAll_DataError
         End With
     End Sub
 
@@ -182,8 +182,8 @@ Partial Public Class FormChild
         With dgvExAiSys
             AddHandler .EditingControlShowing, AddressOf dgvExAiSys_EditingControlShowing
             AddHandler .CellEndEdit, AddressOf dgvExAiSys_CellEndEdit
-            AddHandler .CellEnter, AddressOf dgvExPhAlm_CellEnter
-            AddHandler .DataError, AddressOf dgvExPhAlm_DataError
+            AddHandler .CellEnter, AddressOf dgvExAll_CellEnter
+            AddHandler .DataError, AddressOf dgvExAll_DataError
             AddHandler .CellValidating, AddressOf dgvExAiSys_CellValidating
         End With
     End Sub
@@ -231,8 +231,8 @@ Partial Public Class FormChild
         AddTextBoxColumn(dgvExPhAlm, sTitle(3), dgaR, staticASFactor, 80)
         SetComboSource(dgvExPhAlm, 0, OnOffTable)
         With dgvExPhAlm
-            AddHandler .CellEnter, AddressOf dgvExPhAlm_CellEnter
-            AddHandler .DataError, AddressOf dgvExPhAlm_DataError
+            AddHandler .CellEnter, AddressOf dgvExAll_CellEnter
+            AddHandler .DataError, AddressOf dgvExAll_DataError
             AddHandler .CellValidating, AddressOf dgvExPhAlm_CellValidating
             AddHandler .CellEndEdit, AddressOf dgvExPhAlm_CellEndEdit
         End With
@@ -290,7 +290,7 @@ Partial Public Class FormChild
     End Sub
 
     Private Sub dgvExGrp_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
-        dgvExPhAlm_CellEnter(sender, e)
+        dgvExAll_CellEnter(sender, e)
     End Sub
 
     Private Sub dgvExGrp_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
@@ -352,7 +352,7 @@ Partial Public Class FormChild
     End Sub
 
     Private Sub dgvExMsg_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
-        dgvExPhAlm_CellEnter(sender, e)
+        dgvExAll_CellEnter(sender, e)
     End Sub
 
     Private Sub dgvExMsg_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
@@ -456,7 +456,7 @@ Partial Public Class FormChild
     End Sub
 
     Private Sub dgvExModMst_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
-        dgvExPhAlm_CellEnter(sender, e)
+        dgvExAll_CellEnter(sender, e)
     End Sub
 
     Private Sub dgvExModMst_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
@@ -500,7 +500,7 @@ Partial Public Class FormChild
     End Sub
 
     Private Sub dgvExPDsp_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
-        dgvExPhAlm_CellEnter(sender, e)
+        dgvExAll_CellEnter(sender, e)
     End Sub
 
     Private Sub dgvExPDsp_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
