@@ -46,8 +46,8 @@ Public Class DlgFormula
         Next
 
         '入力の種類（コードは FCodeToStr の範囲）
-        AddKind("CH", 1, COM_CNT)
-        AddKind("DI", 101, DI_CNT)
+        AddKind("CH", OFF_FNC_C + 1, COM_CNT)
+        AddKind("DI", OFF_FNC_DI + 1, DI_CNT)
         AddKind("CM", 501, COM_CNT2)
         AddKind("K", OFF_FNC_K + 1, K_TBL_CNT)
         AddKind("S", OFF_FNC_S + 1, aryInpS.Length)

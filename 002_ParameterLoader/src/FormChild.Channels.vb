@@ -655,7 +655,7 @@ Partial Public Class FormChild
     ''' </summary>
     Private Function ChkErr(ByVal dgv As ClsDgvEx, ByVal col As Integer, ByVal row As Integer, ByVal no As Integer) As Integer
         Dim rname As String = CStr(dgv.Rows(row).HeaderCell.Value)
-        If dgv Is dgvExAiCh Then rname = FCodeToStr(CShort(OFFSET_RAI + 1 + SelRID * 6 + row))
+        If dgv Is dgvExAiCh Then rname = FCodeToStr(CShort(OFF_FNC_RAI + 1 + SelRID * CH_RAI_MAX + row))
         SelectPage(dgv)
         If dgv.Columns(col).Visible Then dgv.CurrentCell = dgv(col, row)
         MsgBoxEx(Me, String.Format(GetXmlMsg(gCulture, "msg", no), rname, dgv.Columns(col).HeaderText), MsgBoxStyle.Exclamation)
