@@ -222,13 +222,12 @@ Public Class RecordJobs
     <Fact>
     Public Sub AddComment()
         Dim frm As FormRecord = OpenRec("REC0001.dmt")
-        For Each txt As String In {"", New String("x"c, 53), "Valve closed"}
-            Dim t As String = txt
+        For Each txt As String In {"", New String("x"c, CMT_STR_NUM + 1), "Valve closed"}
             Answer(Of DlgInputCmt)(Sub(d)
-                                       d.TextCmt.Text = t
+                                       d.TextCmt.Text = txt
                                        d.OK_Button.PerformClick()
                                    End Sub)
-            If t <> "Valve closed" Then Answer(Of DlgMsgBox)()
+            If txt <> "Valve closed" Then Answer(Of DlgMsgBox)()
         Next
         fm.MenuCmtSet.PerformClick()
         AllAnswered()
@@ -243,7 +242,7 @@ Public Class RecordJobs
         frm.DgvCmt.CurrentCell = frm.DgvCmt(2, 0)
         frm.DgvCmt.BeginEdit(True)
         Dim tb As Control = frm.DgvCmt.EditingControl
-        tb.Text = New String("y"c, 52)
+        tb.Text = New String("y"c, CMT_STR_NUM)
         Dim key As New KeyPressEventArgs("z"c)
         GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tb, {key})
         Assert.True(key.Handled)

@@ -76,7 +76,7 @@ Public Class DeviceTests
         Try
             Dim err As String = ""
             Try
-                Dim c As New TcpClient("127.0.0.1", 502)
+                Dim c As New TcpClient("127.0.0.1", PORT_MODBUS)
             Catch ex As SocketException
                 err = ex.Message
             End Try

@@ -94,7 +94,7 @@ Friend Module LoaderEnv
     ''' </summary>
     Friend Function WriteDps(ByVal name As String, ByVal ParamArray lines As String()) As String
         Dim p As String = Path.Combine(WorkDir, name)
-        File.WriteAllBytes(p, Encoding.GetEncoding(932).GetBytes(String.Join(vbCrLf, lines) & vbCrLf))
+        File.WriteAllBytes(p, Encoding.GetEncoding(CODE_SHIFT_JIS).GetBytes(String.Join(vbCrLf, lines) & vbCrLf))
         File.AppendAllText(p, String.Format("ETCRCDAT00,{0:X4}", GetCrcValue(p)))
         Return p
     End Function
@@ -118,7 +118,7 @@ Friend Module LoaderEnv
         Dim all As Byte() = File.ReadAllBytes(p)
         Assert.Equal(String.Format("ETCRCDAT00,{0:X4}", GetCrcValue(p, 15)), Encoding.ASCII.GetString(all, all.Length - 15, 15))
         Dim d As New Dictionary(Of String, String)
-        For Each l As String In Encoding.GetEncoding(932).GetString(all, 0, all.Length - 15).Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        For Each l As String In Encoding.GetEncoding(CODE_SHIFT_JIS).GetString(all, 0, all.Length - 15).Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
             d.Add(l.Substring(0, 10), l.Substring(11))
         Next
         Return d
