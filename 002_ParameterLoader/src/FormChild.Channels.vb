@@ -102,8 +102,7 @@ Partial Public Class FormChild
         With dgvExQfrm
             GrpQfrm.Controls.Add(dgvExQfrm)
             ' DlgQform's titles: entry 3 names the whole expression.
-            Dim sQfrmTitle() As String = Strings.Split(PublicModule.GetXmlMsg(gCulture, "ds", 26), ",")
-            AddTextBoxColumn(dgvExQfrm, sQfrmTitle(3), DataGridViewContentAlignment.MiddleLeft, staticASFactor, 200)     '式
+            AddTextBoxColumn(dgvExQfrm, Strings.Split(PublicModule.GetXmlMsg(gCulture, "ds", 26), ",")(3), DataGridViewContentAlignment.MiddleLeft, staticASFactor, 200)     '式
             .Columns(0).ReadOnly = True
             AddHandler .CellClick, AddressOf dgvExQfrm_CellClick
         End With
