@@ -76,8 +76,8 @@ Partial Public Class FormChild
             AddHandler .CellBeginEdit, AddressOf DgvCh_CellBeginEdit
             AddHandler .EditingControlShowing, AddressOf DgvCh_EditingControlShowing
             AddHandler .CellEndEdit, AddressOf DgvCh_CellEndEdit
-            AddHandler .CellEnter, AddressOf dgvExPhAlm_CellEnter
-            AddHandler .DataError, AddressOf dgvExPhAlm_DataError
+            AddHandler .CellEnter, AddressOf dgvExAll_CellEnter
+            AddHandler .DataError, AddressOf dgvExAll_DataError
             AddHandler .CellValidating, AddressOf DgvCh_CellValidating
             AddHandler .GotFocus, AddressOf Dgv_GotFocus
             AddHandler .LostFocus, AddressOf Dgv_LostFocus
@@ -102,8 +102,7 @@ Partial Public Class FormChild
         With dgvExQfrm
             GrpQfrm.Controls.Add(dgvExQfrm)
             ' DlgQform's titles: entry 3 names the whole expression.
-            Dim sQfrmTitle() As String = Strings.Split(PublicModule.GetXmlMsg(gCulture, "ds", 26), ",")
-            AddTextBoxColumn(dgvExQfrm, sQfrmTitle(3), DataGridViewContentAlignment.MiddleLeft, staticASFactor, 200)     '式
+            AddTextBoxColumn(dgvExQfrm, Strings.Split(PublicModule.GetXmlMsg(gCulture, "ds", 26), ",")(3), DataGridViewContentAlignment.MiddleLeft, staticASFactor, 200)     '式
             .Columns(0).ReadOnly = True
             AddHandler .CellClick, AddressOf dgvExQfrm_CellClick
         End With
@@ -655,7 +654,7 @@ Partial Public Class FormChild
     ''' </summary>
     Private Function ChkErr(ByVal dgv As ClsDgvEx, ByVal col As Integer, ByVal row As Integer, ByVal no As Integer) As Integer
         Dim rname As String = CStr(dgv.Rows(row).HeaderCell.Value)
-        If dgv Is dgvExAiCh Then rname = FCodeToStr(CShort(OFFSET_RAI + 1 + SelRID * 6 + row))
+        If dgv Is dgvExAiCh Then rname = FCodeToStr(CShort(OFF_FNC_RAI + 1 + SelRID * CH_RAI_MAX + row))
         SelectPage(dgv)
         If dgv.Columns(col).Visible Then dgv.CurrentCell = dgv(col, row)
         MsgBoxEx(Me, String.Format(GetXmlMsg(gCulture, "msg", no), rname, dgv.Columns(col).HeaderText), MsgBoxStyle.Exclamation)
