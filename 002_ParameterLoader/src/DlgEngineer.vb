@@ -1,4 +1,5 @@
 Imports System.Globalization
+Imports System.Security.Cryptography
 Imports System.Threading
 
 Public Class DlgEngineer
@@ -66,7 +67,7 @@ Public Class DlgEngineer
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()
         Else
-            If TextPass.Text.ToUpper = "REMOTE" Then
+            If Convert.ToBase64String(New Rfc2898DeriveBytes(TextPass.Text.ToUpper, Convert.FromBase64String(PASSWORD_ENG_SALT), 100000, HashAlgorithmName.SHA256).GetBytes(32)) = PASSWORD_ENG Then
                 LblPass.Visible = False
                 TextPass.Visible = False
                 ' The mode choice takes the place of the hidden password row.

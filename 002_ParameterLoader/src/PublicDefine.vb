@@ -10,7 +10,10 @@ Imports ParameterLoader.FormulaStructure
 Module PublicDefine
     Public Const FID_XML = "1.41"
 
-    Public Const PASSWORD_ENG = "REMOTE"
+    ' The engineer password is kept only as its PBKDF2 hash (HMAC-SHA256, 100000 rounds, this salt),
+    ' in Base64; DlgEngineer hashes the typed word, in upper case, the same way.
+    Public Const PASSWORD_ENG = "lEe1bV1BlHsZs7uhrDmvBDCdon5t4SHHhrTjQZKRtMQ="
+    Public Const PASSWORD_ENG_SALT = "VRMFFg8Tg7LaszmRF68tIA=="
     Public Const PASSWORD_PH = "MODE"
     Public Const REG_PH = "mode"
 
